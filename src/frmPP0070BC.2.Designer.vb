@@ -1,0 +1,51 @@
+Partial Class frmPP0070BC
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents tlStrpAc As System.Windows.Forms.ToolStrip
+    Friend WithEvents MenuStrip1 As System.Windows.Forms.MenuStrip
+    Friend WithEvents FileToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents OptionsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsbClear As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tsbPrintScreen As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tsmClose As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsmClear As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsmPrintScreen As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsbClose As System.Windows.Forms.ToolStripButton
+    Friend WithEvents qtbFY As TELTANORSystem.GUI.Controls.TELTANORTextBox
+    Friend WithEvents qlAcPrompt As TELTANORSystem.GUI.Controls.TELTANORLabel
+    Friend WithEvents qlAcHeading As TELTANORSystem.GUI.Controls.TELTANORLabel
+    Friend WithEvents qtbID As TELTANORSystem.GUI.Controls.TELTANORTextBox
+    Friend WithEvents TeltanorLabel5 As TELTANORSystem.GUI.Controls.TELTANORLabel
+    Friend WithEvents qchkAllowFTEOverages As TELTANORSystem.GUI.Controls.TELTANORCheckBox
+    Friend WithEvents qlFY As TELTANORSystem.GUI.Controls.TELTANORLabel
+    Friend WithEvents qtbFundProgram As TELTANORSystem.GUI.Controls.TELTANORTextBox
+    Friend WithEvents tsmInspect As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsmAdd As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsmDelete As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsmChange As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents tsmSaveAndStay As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsmSaveAndReturn As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents tsbSaveAndReturn As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tsbSaveAndStay As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator6 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents tsbAdd As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tsbChange As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tsbDelete As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tsbInspect As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator5 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents tsbLoadFromYear As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tsmLoadFromYear As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TeltanorLabel8 As TELTANORSystem.GUI.Controls.TELTANORLabel
+    Friend WithEvents qac1 As TELTANORSystem.GUI.Controls.TELTANORAccountClass
+    Friend WithEvents qgEffective As TELTANORSystem.GUI.Controls.TELTANORGridNET
+    Friend WithEvents qgHistory As TELTANORSystem.GUI.Controls.TELTANORGridNET
+    Friend WithEvents SplitContainer1 As System.Windows.Forms.SplitContainer
+    Friend WithEvents qgBC As TELTANORSystem.GUI.Controls.TELTANORGridNET
+    Friend WithEvents qtbStatus As TELTANORSystem.GUI.Controls.TELTANORTextBox
+    Friend WithEvents TeltanorLabel2 As TELTANORSystem.GUI.Controls.TELTANORLabel
+    Friend WithEvents TeltanorLabel1 As TELTANORSystem.GUI.Controls.TELTANORLabel
+    Friend WithEvents qtbRFU1 As TELTANORSystem.GUI.Controls.TELTANORTextBox
+    Friend WithEvents qtbRFU2 As TELTANORSystem.GUI.Controls.TELTANORTextBox
+End Class

@@ -1,0 +1,54 @@
+Partial Class frmPP0070BC
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents colE_Status As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents UcColumns1 As MibeNor.ucColumns
+    Friend WithEvents tsbFTESummary As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tsmFTESummary As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tvBC As System.Windows.Forms.TreeView
+    Friend WithEvents tsbRefreshTree As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator8 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripSeparator7 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents tsmRefreshTree As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Panel1 As System.Windows.Forms.Panel
+    Friend WithEvents tsbExpandTree As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tsbCollapseTree As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tsmExpandTree As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsmCollapseTree As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Panel2 As System.Windows.Forms.Panel
+    Friend WithEvents colSAD_Budgeted As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents colSAD_Position_X As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents colSAD_Released As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents colSAD_Assigned_X As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents colSAD_Assigned_X2 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents colSAD_Available As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents colSAD_Date As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents tsmTransactionsTab As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsmFTETab As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator9 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents tsbShowGrid As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tsbShowTree As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tsmShowGrid As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsmShowTree As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TeltanorLabel3 As TELTANORSystem.GUI.Controls.TELTANORLabel
+    Friend WithEvents SplitContainer3 As System.Windows.Forms.SplitContainer
+    Friend WithEvents tsbGO As System.Windows.Forms.ToolStripDropDownButton
+    Friend WithEvents tsbGO_Headers As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsbGO_Schedules As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsbGO_AddTransactions As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsbGO_TransactionHistory As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsbGO_FTESummary As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsbGO_FTEActualsDetails As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsmGO As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsmGO_Headers As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsmGO_Schedules As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsmGO_AddTransactions As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsmGO_TransactionHistory As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsmGO_FTESummary As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsmGO_FTEActualsDetails As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents colSS_SalarySchedule As System.Windows.Forms.DataGridViewComboBoxColumn
+    Friend WithEvents colSS_SSName As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents colSS_RangeBegin As System.Windows.Forms.DataGridViewComboBoxColumn
+    Friend WithEvents colSS_RangeEnd As System.Windows.Forms.DataGridViewComboBoxColumn
+    Friend WithEvents colSS_SeqNo As System.Windows.Forms.DataGridViewTextBoxColumn
+End Class
