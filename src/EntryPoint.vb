@@ -267,7 +267,7 @@ Module EntryPoint
             .Task_Task = "GENERAL"
         End With
 
-        _MySocketProxy = TELTANORStartup.ClientSocket
+        _MySocketProxy = TELTANORNetBase.TELTANORStartup.ClientSocket
         ' The socket proxy comes from the start-up object. It must get TaskInfo before any request
         ' below is sent.
         _MySocketProxy.TaskInfo = _TaskInformation

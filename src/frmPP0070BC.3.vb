@@ -1,43 +1,42 @@
 Imports System.Text
 Imports QSSSystem.ServiceLayer.ClientServices
 Imports QSSSystem.ServiceLayer.ServiceCalls
-Imports QSSSystem.Databases.PERPAY
-Imports QSSSystem.QSSNetBase
-Imports QSSSystem.QSSNETBase.QSSClass
-Imports QSSSystem.GUI.Controls
-Imports QSSSystem.ConstantsAndStructures.QSSEnumerations
+Imports TELTANORSystem.Databases.PERPAY
+Imports TELTANORSystem.TELTANORNetBase
+Imports TELTANORSystem.TELTANORNetBase.TELTANORClass
+Imports TELTANORSystem.GUI.Controls
+Imports TELTANORSystem.ConstantsAndStructures.TELTANOREnumerations
 
 Partial Public Class frmPP0070BC
     Inherits System.Windows.Forms.Form
 
-    Private Property OriginalBFTE_CTL_TRANS() As D_BFTE_CTL_TRANS()
     Private _SSdic As New Dictionary(Of String, SalarySchedule)
     Private _Rangedic As New Dictionary(Of String, D_PC_RANGE_DEF)
-    Private _mode As QSSEnumerations.DATA_FORM_MODE = DATA_FORM_MODE.None
+    Private _mode As DATA_FORM_MODE = DATA_FORM_MODE.None
 
     Public Sub New()
         InitializeComponent()
     End Sub
 
     Private Sub SetupIcons()
-        tsmAdd.Image = QSSGlobal.GetQSSIcon("icoCREATE24").ToBitmap()
-        tsmChange.Image = QSSGlobal.GetQSSIcon("icoUP24").ToBitmap()
-        tsmClose.Image = QSSGlobal.GetQSSIcon("icoEXIT124").ToBitmap()
-        tsmDelete.Image = QSSGlobal.GetQSSIcon("icoDELETE24").ToBitmap()
-        tsmInspect.Image = QSSGlobal.GetQSSIcon("icoSEARCH224").ToBitmap()
-        tsmAddTransactions.Image = QSSGlobal.GetQSSIcon("icoADDROW24").ToBitmap()
-        tsmSaveAndReturn.Image = QSSGlobal.GetQSSIcon("icoGO2LEFTRETURN_24").ToBitmap
-        tsmPrintScreen.Image = QSSGlobal.GetQSSIcon("icoPRINTSCREEN24").ToBitmap()
-        tsmClear.Image = QSSGlobal.GetQSSIcon("icoERASE24").ToBitmap()
-        tsmLoadFromYear.Image = QSSGlobal.GetQSSIcon("icoBINOCULR24").ToBitmap()
+        tsmAdd.Image = TELTANORGlobal.GetTELTANORIcon("icoCREATE24").ToBitmap()
+        tsmChange.Image = TELTANORGlobal.GetTELTANORIcon("icoUP24").ToBitmap()
+        tsmClose.Image = TELTANORGlobal.GetTELTANORIcon("icoEXIT124").ToBitmap()
+        tsmDelete.Image = TELTANORGlobal.GetTELTANORIcon("icoDELETE24").ToBitmap()
+        tsmInspect.Image = TELTANORGlobal.GetTELTANORIcon("icoSEARCH224").ToBitmap()
+        tsmAddTransactions.Image = TELTANORGlobal.GetTELTANORIcon("icoADDROW24").ToBitmap()
+        tsmSaveAndReturn.Image = TELTANORGlobal.GetTELTANORIcon("icoGO2LEFTRETURN_24").ToBitmap
+        tsmPrintScreen.Image = TELTANORGlobal.GetTELTANORIcon("icoPRINTSCREEN24").ToBitmap()
+        tsmClear.Image = TELTANORGlobal.GetTELTANORIcon("icoERASE24").ToBitmap()
+        tsmLoadFromYear.Image = TELTANORGlobal.GetTELTANORIcon("icoBINOCULR24").ToBitmap()
 
-        tsmFTESummary.Image = QSSGlobal.GetQSSIcon("icoSEARCH324").ToBitmap()
-        tsmRefreshTree.Image = QSSGlobal.GetQSSIcon("icoREFRESH24").ToBitmap()
-        tsmShowGrid.Image = QSSGlobal.GetQSSIcon("icoGRID24").ToBitmap()
-        tsmShowTree.Image = QSSGlobal.GetQSSIcon("icoTREEVIEW24").ToBitmap()
-        tsmExpandTree.Image = QSSGlobal.GetQSSIcon("icoEXPANDBRANCHES24").ToBitmap()
-        tsmCollapseTree.Image = QSSGlobal.GetQSSIcon("icoCOLLAPSEBRANCHES24").ToBitmap()
-        tsmGO.Image = QSSGlobal.GetQSSIcon("icoGRIDOUTPUT24").ToBitmap()
+        tsmFTESummary.Image = TELTANORGlobal.GetTELTANORIcon("icoSEARCH324").ToBitmap()
+        tsmRefreshTree.Image = TELTANORGlobal.GetTELTANORIcon("icoREFRESH24").ToBitmap()
+        tsmShowGrid.Image = TELTANORGlobal.GetTELTANORIcon("icoGRID24").ToBitmap()
+        tsmShowTree.Image = TELTANORGlobal.GetTELTANORIcon("icoTREEVIEW24").ToBitmap()
+        tsmExpandTree.Image = TELTANORGlobal.GetTELTANORIcon("icoEXPANDBRANCHES24").ToBitmap()
+        tsmCollapseTree.Image = TELTANORGlobal.GetTELTANORIcon("icoCOLLAPSEBRANCHES24").ToBitmap()
+        tsmGO.Image = TELTANORGlobal.GetTELTANORIcon("icoGRIDOUTPUT24").ToBitmap()
 
         ' Each button reuses the bitmap already loaded for its menu item, so the two always show
         ' the same icon.
@@ -108,7 +107,7 @@ Partial Public Class frmPP0070BC
         For Each CTL As Control In Me.Controls
             ' Only direct children of the form are scanned, so required controls inside panels or
             ' group boxes are not found. Tag is tested for Nothing before its type is read.
-            If CTL.Tag IsNot Nothing AndAlso CTL.GetType IsNot GetType(QSSLabel) AndAlso CTL.Visible AndAlso CTL.Tag.GetType Is GetType(String) Then
+            If CTL.Tag IsNot Nothing AndAlso CTL.GetType IsNot GetType(TELTANORLabel) AndAlso CTL.Visible AndAlso CTL.Tag.GetType Is GetType(String) Then
                 If Trim(CTL.Tag) = "R" Then
                     ' The array grows by one element per match.
                     ReDim Preserve RequiredControls(i)
@@ -126,7 +125,7 @@ Partial Public Class frmPP0070BC
     ''' Shared by several text boxes; selecting all lets typing replace the old value.
     ''' </summary>
     Private Sub TextBox_Enter(sender As Object, e As EventArgs) Handles qtbFY.Enter, qtbFundProgram.Enter, qtbControlType.Enter, qtbDesc.Enter
-        Dim TB As QSSTextBox = TryCast(sender, QSSTextBox)
+        Dim TB As TELTANORTextBox = TryCast(sender, TELTANORTextBox)
         If TB Is Nothing Then Exit Sub
 
         TB.SelectAll()
@@ -387,8 +386,8 @@ Partial Public Class frmPP0070BC
     End Function
 
     Private Sub SetUpStatusStrips()
-        _SSManager = New QSSStatusStripManager(Me)
-        Call _SSManager.SetUpStatusStrips(True, True, True, False, True, True, True, True, True, QSSStatusStripMode.Standard, DATA_FORM_MODE.None)
+        _SSManager = New TELTANORStatusStripManager(Me)
+        Call _SSManager.SetUpStatusStrips(True, True, True, False, True, True, True, True, True, TELTANORStatusStripMode.Standard, DATA_FORM_MODE.None)
         Call DisplayMode(DATA_FORM_MODE.None)
     End Sub
 

@@ -464,7 +464,7 @@ Partial Public Class frmPP0070BC
         CType(qgEffective, System.Windows.Forms.DataGridView).EndEdit()
 
         For i = 0 To CType(qgEffective, System.Windows.Forms.DataGridView).RowCount - 1
-            effDate = GetCellValue_Date(qgEffective, i, , 1, "", Nothing)
+            effDate = GetCellValue_Date(qgEffective, i, False, 1, "", Nothing)
             projectedAmount = GetCellValue_Double(qgEffective, i, 2, "", 0)
 
             If Not isZeroDate(effDate) AndAlso projectedAmount <> 0 Then
@@ -479,7 +479,7 @@ Partial Public Class frmPP0070BC
         effArray = New D_BFTE_CTL_TRANS(entries - 1) {}
         entries = 0
         For i = 0 To CType(qgEffective, System.Windows.Forms.DataGridView).RowCount - 1
-            effDate = GetCellValue_Date(qgEffective, i, , 1, "", Nothing)
+            effDate = GetCellValue_Date(qgEffective, i, False, 1, "", Nothing)
             projectedAmount = GetCellValue_Double(qgEffective, i, 2, "", 0)
             desc = GetCellValue_String(qgEffective, i, 3, "", "")
             tranFlag = GetCellValue_String(qgEffective, i, 4, "", "")

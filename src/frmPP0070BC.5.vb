@@ -200,7 +200,6 @@ Partial Public Class frmPP0070BC
         End Try
 
     End Sub
-    Private Property OriginalBFTE_CTL_TRANS As TELTANORSystem.Databases.PERPAY.D_BFTE_CTL_TRANS()
 
     Private Sub getBFTECtlTransRecords(ByVal bch As TELTANORSystem.Databases.PERPAY.D_BFTE_CTL_HDR)
         DisplayMsg("Getting BFTE Control Trans Records ...")
@@ -317,7 +316,6 @@ Partial Public Class frmPP0070BC
 
     End Sub
 
-    Private Property OriginalBFTE_CTL_MONTHs As TELTANORSystem.Databases.PERPAY.D_BFTE_CTL_MONTH()
     Private Sub getBFTECtlMonths(ByVal FY As String, ByVal ID As String,
                                  ByVal Datefrom As Date, ByVal Dateto As Date, ByVal columns() As String)
         DisplayMsg("Getting BFTE Control Month Records ...")

@@ -85,6 +85,6 @@ Partial Public Class frmPP0070SP
     ''' <remarks></remarks>
     Private Sub LoadSettings()
         ' The form size and position saved on closing are restored here.
-        LoadFormDimensions(Me, SettingsPP0070SPFormLocationX, SettingsPP0070SPFormLocationY, SettingsPP0070SPFormWidth, SettingsPP0070SPFormHeight, 600, 676)
+        modGlobal.LoadFormDimensions(Me, SettingsPP0070SPFormLocationX, SettingsPP0070SPFormLocationY, SettingsPP0070SPFormWidth, SettingsPP0070SPFormHeight, 600, 676)
     End Sub
 End Class

@@ -132,7 +132,7 @@ Public Class frmPP0708
 
         ' The starting state comes from the user setting, and _PinkON keeps it so the next Ctrl+H
         ' toggles from there.
-        _PinkON = modGlobal.SettingsAutoHighlightRequiredFields()
+        _PinkON = modGlobal.SettingsAutoHighlightRequiredFields
         If _PinkON Then
             RequiredFieldsHighlighter.HighlightRequiredFields(Me)
         Else

@@ -127,7 +127,7 @@ Public Class frmReport
         Dim ctrlRequired() As Control = PCL100.GetRequiredFields()
         RequiredFieldsHighlighter.RegisterForm(Me, ctrlRequired)
         ' The starting state comes from the user setting, and Ctrl+H toggles from there.
-        _PinkON = SettingsAutoHighlightRequiredFields()
+        _PinkON = SettingsAutoHighlightRequiredFields
 
         If _PinkON Then
             RequiredFieldsHighlighter.HighlightRequiredFields(Me)

@@ -935,7 +935,7 @@ Module modGlobal
                     .AppendLine("Specific cause: District masterfile couldn't be retrieved")
                     ' The End that follows stops the whole application at once. The user sees this
                     ' box and the program closes.
-                    MsgBox(message.ToString, vbOKOnly + vbCritical, "HR California Retirement")
+                    MsgBox(message.ToString, vbOKOnly Or vbCritical, "HR California Retirement")
                     End
                 End With
             End If
@@ -959,7 +959,7 @@ Module modGlobal
                     .AppendLine("Your system is not configured correctly to view employee data.")
                     .AppendLine()
                     .AppendLine("Specific cause: Logon district not found in masterfile records")
-                    MsgBox(message.ToString, vbOKOnly + vbCritical, "HR California Retirement")
+                    MsgBox(message.ToString, vbOKOnly Or vbCritical, "HR California Retirement")
                     End
                 End With
             End If

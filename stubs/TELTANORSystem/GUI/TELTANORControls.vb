@@ -1,0 +1,204 @@
+' Stand-in for the absent TELTANORSystem framework: label, text box, check box, combo box and date picker controls.
+Imports TELTANORSystem.ConstantsAndStructures.TELTANOREnumerations
+
+Namespace GUI.Controls
+
+    Friend Module EditLock
+        Friend Sub PaintEditable(ByVal c As Control, ByVal editable As Boolean, ByVal unEditable As Color, ByRef saved As Color)
+            If editable Then
+                If Not saved.IsEmpty Then c.BackColor = saved : saved = Color.Empty
+            ElseIf Not unEditable.IsEmpty Then
+                If saved.IsEmpty Then saved = c.BackColor
+                c.BackColor = unEditable
+            End If
+        End Sub
+        Friend Function BlocksMouse(ByRef m As Message, ByVal editable As Boolean, ByVal c As Control) As Boolean
+            If editable OrElse Not (m.Msg = &H201 OrElse m.Msg = &H203 OrElse m.Msg = &H20A) Then Return False
+            If m.Msg = &H201 Then c.Focus()
+            Return True
+        End Function
+    End Module
+
+    Public Class TELTANORLabel
+        Inherits Label
+        Public Property BorderColor As Color : Public Property BorderDashStyle As Drawing2D.DashStyle : Public Property BorderWidth As Single
+        Public Property OnFocusForeColor As Color : Public Property WillDrawBorder As Boolean
+    End Class
+
+    Public Class TELTANORTextBox
+        Inherits TextBox
+        Private _editable As Boolean = True, _unEditable As Color, _saved As Color
+        Public Property AllowNegativeNumbers As Boolean : Public Property AssociateLabel As Label : Public Property AssociateLabelAutoSize As Boolean
+        Public Property AssociateLabelHighlightOnFocus As Boolean : Public Property AssociateLabelPadding As Integer : Public Property AssociateLabelPosition As TELTANORCaptionlabelPosition
+        Public Property AssociateLabelText As String : Public Property BackColorOnFocus As Color : Public Property ChangeBackColorOnFocus As Boolean
+        Public Property ContentSpec As TELTANORTextSpec : Public Property EnforceLowerCase As Boolean : Public Property EnforceNormalCase As Boolean
+        Public Property EnforceUpperCase As Boolean : Public Property HasAssociateLabel As Boolean : Public Property MoneyPrecision As Integer
+
+        Public Property Editable As Boolean
+            Get
+                Return _editable
+            End Get
+            Set(ByVal value As Boolean)
+                _editable = value : [ReadOnly] = Not value
+                PaintEditable(Me, value, _unEditable, _saved)
+            End Set
+        End Property
+
+        Public Property BackColorOnUnEditable As Color
+            Get
+                Return _unEditable
+            End Get
+            Set(ByVal value As Color)
+                _unEditable = value : PaintEditable(Me, _editable, value, _saved)
+            End Set
+        End Property
+    End Class
+
+    Public Class TELTANORCheckBox
+        Inherits CheckBox
+        Public Property Editable As Boolean = True
+
+        Protected Overrides Sub OnClick(ByVal e As EventArgs)
+            If Editable OrElse Not AutoCheck Then MyBase.OnClick(e) : Return
+            AutoCheck = False
+            Try
+                MyBase.OnClick(e)
+            Finally
+                AutoCheck = True
+            End Try
+        End Sub
+    End Class
+
+    Public Class TELTANORComboBox
+        Inherits ComboBox
+        Private _editable As Boolean = True, _unEditable As Color, _saved As Color
+        Public Property AssociateLabel As Label : Public Property AssociateLabelAutoSize As Boolean : Public Property AssociateLabelHighlightOnFocus As Boolean
+        Public Property AssociateLabelPadding As Integer : Public Property AssociateLabelPosition As TELTANORCaptionlabelPosition : Public Property AssociateLabelText As String
+        Public Property GrowOnGotFocus As Boolean : Public Property GrowToFit As TELTANORControlGrowToFitSpecs : Public Property HasAssociateLabel As Boolean
+        Public Property IsMasterFile As Boolean
+
+        Public Property Editable As Boolean
+            Get
+                Return _editable
+            End Get
+            Set(ByVal value As Boolean)
+                _editable = value : PaintEditable(Me, value, _unEditable, _saved)
+            End Set
+        End Property
+
+        Public Property BackColorOnUnEditable As Color
+            Get
+                Return _unEditable
+            End Get
+            Set(ByVal value As Color)
+                _unEditable = value : PaintEditable(Me, _editable, value, _saved)
+            End Set
+        End Property
+
+        Public Sub Clear()
+            Items.Clear()
+        End Sub
+
+        Public Sub AddItem(ByVal text As String, ByVal tag As Object)
+            Items.Add(New SharedClasses.TELTANORListItem(text, tag))
+        End Sub
+
+        Protected Overrides Sub WndProc(ByRef m As Message)
+            If Not BlocksMouse(m, _editable, Me) Then MyBase.WndProc(m)
+        End Sub
+
+        Protected Overrides Sub OnKeyDown(ByVal e As KeyEventArgs)
+            MyBase.OnKeyDown(e)
+            If Not _editable Then e.SuppressKeyPress = True
+        End Sub
+
+        Protected Overrides Sub OnKeyPress(ByVal e As KeyPressEventArgs)
+            If Not _editable Then e.Handled = True
+            MyBase.OnKeyPress(e)
+        End Sub
+    End Class
+
+    Public Class TELTANORDateTimePicker
+        Inherits DateTimePicker
+        Public Shared ReadOnly ZERO_DATE As Date = #1/1/1900#
+        Private _editable As Boolean = True, _unEditable As Color, _saved As Color
+        Private _cleared As Boolean, _format As DateTimePickerFormat, _customFormat As String
+        Public Property AssociateLabel As Label : Public Property AssociateLabelAutoSize As Boolean : Public Property AssociateLabelHighlightOnFocus As Boolean
+        Public Property AssociateLabelPadding As Integer : Public Property AssociateLabelPosition As TELTANORCaptionlabelPosition : Public Property AssociateLabelText As String
+        Public Property DateOnError As TELTANORDateOnErrorSpecs : Public Property DateTimeFormat As TELTANORDateTimeFormat : Public Property HasAssociateLabel As Boolean
+        Public Property Style As TELTANORDatePickerStyle
+
+        Public ReadOnly Property DateOnScreen As Date
+            Get
+                Return If(_cleared, ZERO_DATE, MyBase.Value.Date)
+            End Get
+        End Property
+
+        Public ReadOnly Property MaskedTB As Control
+            Get
+                Return Me
+            End Get
+        End Property
+
+        Public Shadows Property Value As Date
+            Get
+                Return MyBase.Value
+            End Get
+            Set(ByVal value As Date)
+                MyBase.Value = value : ShowDate()
+            End Set
+        End Property
+
+        Public Sub ClearDate()
+            If Not _cleared Then _format = Format : _customFormat = CustomFormat
+            _cleared = True
+            Format = DateTimePickerFormat.Custom : CustomFormat = " "
+        End Sub
+
+        Private Sub ShowDate()
+            If Not _cleared Then Return
+            _cleared = False
+            CustomFormat = _customFormat : Format = _format
+        End Sub
+
+        Public Property Editable As Boolean
+            Get
+                Return _editable
+            End Get
+            Set(ByVal value As Boolean)
+                _editable = value : PaintEditable(Me, value, _unEditable, _saved)
+            End Set
+        End Property
+
+        Public Property BackColorOnUnEditable As Color
+            Get
+                Return _unEditable
+            End Get
+            Set(ByVal value As Color)
+                _unEditable = value : PaintEditable(Me, _editable, value, _saved)
+            End Set
+        End Property
+
+        Protected Overrides Sub OnValueChanged(ByVal e As EventArgs)
+            ShowDate() : MyBase.OnValueChanged(e)
+        End Sub
+
+        Protected Overrides Sub OnCloseUp(ByVal e As EventArgs)
+            ShowDate() : MyBase.OnCloseUp(e)
+        End Sub
+
+        Protected Overrides Sub WndProc(ByRef m As Message)
+            If Not BlocksMouse(m, _editable, Me) Then MyBase.WndProc(m)
+        End Sub
+
+        Protected Overrides Sub OnKeyDown(ByVal e As KeyEventArgs)
+            MyBase.OnKeyDown(e)
+            If Not _editable Then
+                e.SuppressKeyPress = True
+            ElseIf _cleared AndAlso Not e.Handled AndAlso e.KeyCode <> Keys.ShiftKey AndAlso e.KeyCode <> Keys.ControlKey Then
+                ShowDate()
+            End If
+        End Sub
+    End Class
+
+End Namespace

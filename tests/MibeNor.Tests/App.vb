@@ -1,0 +1,117 @@
+Imports System.IO
+Imports System.Threading
+Imports TELTANORSystem.TELTANORNetBase
+
+''' <summary>
+''' Starts the program as a user does (EntryPoint.main) on its own UI thread, from a fresh copy of
+''' the stand-in's data, and lets a test act on its windows there. Every dialog the program shows
+''' is read and answered (with the test's answers in order, else its first button).
+''' </summary>
+Public NotInheritable Class App
+    Private Shared _ui As Thread
+    Private Shared ReadOnly _started As New ManualResetEventSlim
+    Private Shared ReadOnly _dialogs As New List(Of String)
+    Private Shared ReadOnly _answers As New Queue(Of String)
+    Private Shared ReadOnly _seen As New HashSet(Of Form)
+    Private Shared _onStarted As Func(Of Boolean)
+
+    ''' <summary>Runs main with the arguments until it returns or onStarted says it is done; gives the dialogs seen.</summary>
+    Public Shared Function StartProgram(ByVal args As String(), ByVal onStarted As Func(Of Boolean), ParamArray answers() As String) As List(Of String)
+        Dim data As String = Path.Combine(Path.GetTempPath, "mibenor-tests-" & Guid.NewGuid.ToString("N"))
+        Environment.SetEnvironmentVariable("TELTANOR_DATA", data)
+        StandInServer.Reset()
+        _onStarted = onStarted
+        For Each a As String In answers : _answers.Enqueue(a) : Next
+        _ui = New Thread(Sub()
+                             Dim t As New System.Windows.Forms.Timer With {.Interval = 50}
+                             AddHandler t.Tick, AddressOf Watch
+                             t.Start()
+                             EntryPoint.main(args)
+                             _started.Set()
+                         End Sub)
+        _ui.SetApartmentState(ApartmentState.STA)
+        _ui.IsBackground = True
+        _ui.Start()
+        Assert.True(_started.Wait(TimeSpan.FromSeconds(90)), "the program did not start")
+        Return Taken()
+    End Function
+
+    ''' <summary>The program as one shared run: started once, its data reset before each test.</summary>
+    Public Shared Sub Start()
+        SyncLock _dialogs
+            If _ui Is Nothing Then StartProgram(New String() {}, Function() EntryPoint._mainForm.Visible)
+        End SyncLock
+        StandInServer.Reset()
+    End Sub
+
+    Private Shared Sub Watch(ByVal sender As Object, ByVal e As EventArgs)
+        If Not _started.IsSet AndAlso _onStarted IsNot Nothing AndAlso _onStarted() Then _started.Set()
+        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList
+            If Not f.Modal OrElse _seen.Contains(f) Then Continue For
+            _seen.Add(f)
+            SyncLock _dialogs
+                _dialogs.Add(f.Text & ": " & DialogText(f))
+                Dim answer As String = If(_answers.Count > 0, _answers.Dequeue, Nothing)
+                Dim b As Button = Controls(Of Button)(f).FirstOrDefault(Function(x) answer Is Nothing OrElse x.Text.Replace("&", "") = answer)
+                If b IsNot Nothing Then b.PerformClick() Else f.Close()
+            End SyncLock
+        Next
+    End Sub
+
+    ''' <summary>The text a dialog shows: its labels, or the message a plain message box draws itself.</summary>
+    Private Shared Function DialogText(ByVal f As Form) As String
+        Dim fld = f.GetType.GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        If fld IsNot Nothing Then Return CStr(fld.GetValue(f))
+        Return String.Join(" ", Controls(Of Control)(f).Where(Function(c) TypeOf c Is Label OrElse TypeOf c Is TextBoxBase).Select(Function(c) c.Text))
+    End Function
+
+    ''' <summary>All controls of a type inside a control, depth first.</summary>
+    Public Shared Function Controls(Of T As Control)(ByVal parent As Control) As IEnumerable(Of T)
+        Return parent.Controls.Cast(Of Control).SelectMany(Function(c) Controls(Of T)(c).Concat(If(TypeOf c Is T, {CType(c, T)}, {})))
+    End Function
+
+    Private Shared Function Taken() As List(Of String)
+        SyncLock _dialogs
+            Dim r As New List(Of String)(_dialogs)
+            _dialogs.Clear()
+            _answers.Clear()
+            Return r
+        End SyncLock
+    End Function
+
+    ''' <summary>Does an action on the UI thread, answering its dialogs; gives the dialogs it showed.</summary>
+    Public Shared Function [Do](ByVal action As Action, ParamArray answers() As String) As List(Of String)
+        SyncLock _dialogs
+            For Each a As String In answers : _answers.Enqueue(a) : Next
+        End SyncLock
+        Dim done As New ManualResetEventSlim
+        Dim failure As Exception = Nothing
+        EntryPoint._mainForm.BeginInvoke(Sub()
+                                              Try
+                                                  action()
+                                              Catch ex As Exception
+                                                  failure = ex
+                                              End Try
+                                              done.Set()
+                                          End Sub)
+        Assert.True(done.Wait(TimeSpan.FromSeconds(60)), "the action did not end")
+        EntryPoint._mainForm.Invoke(Sub() Application.DoEvents())
+        If failure IsNot Nothing Then Throw New Exception("on the UI thread", failure)
+        Return Taken()
+    End Function
+
+    ''' <summary>Waits until a condition, read on the UI thread, holds.</summary>
+    Public Shared Function WaitFor(ByVal condition As Func(Of Boolean)) As Boolean
+        For i As Integer = 1 To 100
+            If [Get](condition) Then Return True
+            Thread.Sleep(100)
+        Next
+        Return False
+    End Function
+
+    ''' <summary>Reads a value on the UI thread.</summary>
+    Public Shared Function [Get](Of T)(ByVal f As Func(Of T)) As T
+        Return CType(EntryPoint._mainForm.Invoke(f), T)
+    End Function
+
+End Class
