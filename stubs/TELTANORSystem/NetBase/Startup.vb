@@ -75,8 +75,8 @@ Namespace TELTANORNetBase
         End Sub
 
         Public Shared Sub GetSettings(ByVal userName As String, ByVal app As String, ByVal moduleName As String, ByVal task As String)
-            QSSXDSProxy.LoadSettings(userName)
-            StandInServer.Post(Sub() TELTANORGlobal._XDSCallBack.RaiseDoneGettingSettings(New QSSXDSProxy.SettingsEntryNET() {}))
+            Dim entries As QSSXDSProxy.SettingsEntryNET() = QSSXDSProxy.LoadSettings(userName)
+            StandInServer.Post(Sub() TELTANORGlobal._XDSCallBack.RaiseDoneGettingSettings(entries))
         End Sub
 
     End Class

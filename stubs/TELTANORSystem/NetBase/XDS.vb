@@ -17,13 +17,18 @@ Namespace TELTANORNetBase
         Private Shared ReadOnly _updates As New List(Of String())
         Private Shared ReadOnly _requestedMF As New List(Of String)
 
-        Friend Shared Sub LoadSettings(ByVal userName As String)
+        ''' <summary>Loads the user's stored settings and gives them as entries.</summary>
+        Friend Shared Function LoadSettings(ByVal userName As String) As SettingsEntryNET()
             _user = Trim(userName) : _settings.Clear()
+            Dim entries As New List(Of SettingsEntryNET)
             For Each l As String In StandInServer.ReadLines("SETTINGS")
                 Dim f As String() = StandInServer.Cut(l, 12, 12, 40, 0)
-                If String.Equals(f(0), _user, StringComparison.OrdinalIgnoreCase) Then _settings(f(1) & "|" & f(2)) = f(3)
+                If Not String.Equals(f(0), _user, StringComparison.OrdinalIgnoreCase) Then Continue For
+                _settings(f(1) & "|" & f(2)) = f(3)
+                entries.Add(New SettingsEntryNET With {.Section = f(1), .Key = f(2), .Value = f(3)})
             Next
-        End Sub
+            Return entries.ToArray
+        End Function
 
         Public Shared Function SettingValue(ByVal section As String, ByVal key As String, ByVal defaultValue As String) As String
             Dim v As String = Nothing
