@@ -6,7 +6,7 @@ Imports TELTANORSystem.GUI.Controls
 Public Class ucFieldMnemonics
 
     ''' <summary>
-    ''' Raised when the user leaves a box whose text changed, with the values as GetValues(True).
+    ''' Raised when the user leaves a box whose text changed, with the values as GetValues(False).
     ''' </summary>
     Public Event Changed(ByVal values() As String)
     ''' <summary>
@@ -189,7 +189,7 @@ Public Class ucFieldMnemonics
         Else
             RaiseEvent Message("")
         End If
-        RaiseEvent Changed(Me.GetValues(True))
+        RaiseEvent Changed(Me.GetValues(False))
     End Sub
 
 End Class
