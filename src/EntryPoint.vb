@@ -415,7 +415,7 @@ Module EntryPoint
             ElseIf _JobScriptForm.IsDisposed = True Then
                 _JobScriptForm = New frmJobScript
             End If
-            Return _JobScriptForm
+            Return frmJobScript
         End Get
     End Property
 

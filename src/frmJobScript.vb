@@ -53,7 +53,7 @@ Public Class frmJobScript
 
     Private Sub frmJobScript_Load(sender As Object, e As EventArgs) Handles Me.Load
         ' Nothing is turned into an empty string before it is shown.
-        If _RichText Is Nothing Then _RichText = ""
+        If _RichText Is Nothing Then _RichText = RichTextBox1.Text
         RichTextBox1.Text = _RichText
         SetupToolBar()
     End Sub

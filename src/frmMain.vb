@@ -1491,6 +1491,11 @@ Public Class frmMain
                 currForm = _PP0730form
                 _PP0730form.MyLinkNode = LN
 
+            Case "OP08"
+                newText = "Loading " & Trim(_CurrNodeText) & "..."
+                If _ReportForm Is Nothing OrElse _ReportForm.IsDisposed Then _ReportForm = New frmReport
+                _ReportForm.ReportSelection = "pcl100" : _ReportForm.MyLinkNode = LN : currForm = _ReportForm
+
             Case "whatever"
                 MsgBox("This function is not implemented", MsgBoxStyle.Exclamation, TELTANORGlobal.ApplicationFriendlyName)
                 Exit Sub

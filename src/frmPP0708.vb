@@ -475,6 +475,7 @@ Public Class frmPP0708
             dataPP0708(3) = getCCYYMMDDStringFromDate(.qdpTo.DateOnScreen)
             ' An empty sort option text makes Substring throw.
             dataPP0708(4) = .qcbSortOption.Text.Substring(0, 1)
+            dataPP0708(5) = "" : dataPP0708(6) = ""
 
             ' GetValues must return at least 10 values, or Array.Copy throws.
             Array.Copy(.UcAccountClassMasks1.GetValues(True), 0, dataPP0708, 7, 10)

@@ -492,6 +492,7 @@ Public Class frmPP0712
             data(3) = getCCYYMMDDStringFromDate(.qdpTo.DateOnScreen)
             ' Substring(0, 1) needs at least one character in the sort option text.
             data(4) = .qcbSortOption.Text.Substring(0, 1)
+            data(5) = "" : data(6) = ""
 
             ' GetValues must return at least ten entries for this copy.
             Array.Copy(.UcAccountClassMasks1.GetValues(True), 0, data, 7, 10)

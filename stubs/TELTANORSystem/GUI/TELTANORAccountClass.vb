@@ -203,6 +203,14 @@ Namespace GUI.Controls
                 e.Handled = True
             Else
                 e.KeyChar = c
+                ' A full box (the question marks show how much it holds) is typed over.
+                If SelectionLength = 0 AndAlso MaxLength > 0 AndAlso Text.Length >= MaxLength Then
+                    Dim p As Integer = SelectionStart
+                    Do While p < Text.Length AndAlso IsDelim(Text(p))
+                        p += 1
+                    Loop
+                    If p < Text.Length Then SelectionStart = p : SelectionLength = 1
+                End If
             End If
         End Sub
 

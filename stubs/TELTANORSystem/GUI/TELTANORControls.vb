@@ -145,6 +145,7 @@ Namespace GUI.Controls
                 Return MyBase.Value
             End Get
             Set(ByVal value As Date)
+                If value <= ZERO_DATE Then ClearDate() : Return
                 MyBase.Value = value : ShowDate()
             End Set
         End Property

@@ -32,10 +32,10 @@ Namespace TELTANORNetBase
         ''' <summary>Builds the strip: message, mode, user, progress, district, year, date, server, program; each flag shows one panel.</summary>
         Public Sub SetUpStatusStrips(ByVal b1 As Boolean, ByVal b2 As Boolean, ByVal b3 As Boolean, ByVal b4 As Boolean, ByVal b5 As Boolean, ByVal b6 As Boolean, ByVal b7 As Boolean, ByVal b8 As Boolean, ByVal b9 As Boolean, ByVal mode As TELTANORStatusStripMode, ByVal dataMode As DATA_FORM_MODE)
             Dim strip As New StatusStrip With {.Name = "TELTANORStatusStrip"}
-            _message = New ToolStripStatusLabel With {.Spring = True, .TextAlign = ContentAlignment.MiddleLeft, .Visible = b1}
+            _message = New ToolStripStatusLabel With {.TextAlign = ContentAlignment.MiddleLeft, .Visible = b1}
             _mode = New ToolStripStatusLabel With {.Visible = b2, .BorderSides = ToolStripStatusLabelBorderSides.Left}
             _progress = New ToolStripProgressBar With {.Visible = False}
-            strip.Items.AddRange(New ToolStripItem() {_message, _mode,
+            strip.Items.AddRange(New ToolStripItem() {_message, New ToolStripStatusLabel With {.Spring = True}, _mode,
                 New ToolStripStatusLabel(TELTANORClass.UserName) With {.Visible = b3}, _progress,
                 New ToolStripStatusLabel(TELTANORClass.UserDiNo) With {.Visible = b5},
                 New ToolStripStatusLabel(TELTANORClass.UserYear) With {.Visible = b6},

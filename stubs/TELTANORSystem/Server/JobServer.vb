@@ -13,7 +13,7 @@ Namespace TELTANORNetBase
             {"PP0708", {{"TITLE", 1, 30}, {"FY", 31, 2}, {"FROM", 33, 10}, {"TO", 43, 10}, {"OVERDRAWN", 53, 1}, {"SORT", 54, 1}, {"COLUMNS", 126, 10}}},
             {"PP0712", {{"TITLE", 1, 30}, {"FY", 31, 2}, {"FROM", 33, 10}, {"TO", 43, 10}, {"EFFECTIVE", 53, 10}, {"OVERDRAWN", 63, 1}, {"SORT", 64, 1}, {"MNEMONICS", 105, -517}, {"COLUMNS", -517, 10}, {"ORPHAN", -507, 1}}},
             {"PP0730", {{"FY", 1, 2}, {"RESYNC", 3, 1}, {"RESTORE", 4, 1}, {"SAVEID", 5, 6}}},
-            {"PCL100", {{"TITLE", 1, 30}, {"REFFROM", 31, 10}, {"REFTO", 41, 10}, {"PAYFROM", 51, 10}, {"PAYTO", 61, 10}, {"SORT", 71, 1}}}}
+            {"PCL100", {{"TITLE", 1, 30}, {"REFFROM", 31, 8}, {"REFTO", 39, 8}, {"PAYFROM", 47, 8}, {"PAYTO", 55, 8}, {"SORT", 63, 1}}}}
 
         Friend Shared Function Handle(ByVal cmd As String, ByVal opt As String, ByVal data As String, ByVal sdt As String) As List(Of StandInServer.Reply)
             If cmd <> "03" OrElse opt <> "01" Then Return Nothing
