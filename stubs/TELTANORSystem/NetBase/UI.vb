@@ -35,7 +35,7 @@ Namespace TELTANORNetBase
             _message = New ToolStripStatusLabel With {.TextAlign = ContentAlignment.MiddleLeft, .Visible = b1}
             _mode = New ToolStripStatusLabel With {.Visible = b2, .BorderSides = ToolStripStatusLabelBorderSides.Left}
             _progress = New ToolStripProgressBar With {.Visible = False}
-            strip.Items.AddRange(New ToolStripItem() {_message, New ToolStripStatusLabel With {.Spring = True}, _mode,
+            strip.Items.AddRange(New ToolStripItem() {_message, _mode, New ToolStripStatusLabel With {.Spring = True},
                 New ToolStripStatusLabel(TELTANORClass.UserName) With {.Visible = b3}, _progress,
                 New ToolStripStatusLabel(TELTANORClass.UserDiNo) With {.Visible = b5},
                 New ToolStripStatusLabel(TELTANORClass.UserYear) With {.Visible = b6},
