@@ -4,8 +4,8 @@ Imports System.Globalization
 Namespace Databases
 
     Friend Module RecordText
-        ''' <summary>The zero date; written as "00000000" (as are 1/1/0001 and 12/31/1899).</summary>
-        Friend ReadOnly ZeroDate As Date = New Date(1900, 1, 1)
+        ''' <summary>The zero date; written as "00000000" (as is 1/1/0001).</summary>
+        Friend ReadOnly ZeroDate As Date = New Date(1899, 12, 31)
     End Module
 
     Friend Delegate Sub FieldMapper(Of T)(ByRef value As T)
@@ -66,7 +66,7 @@ Namespace Databases
         Friend Sub Dat(ByRef v As Date)
             If Reading Then
                 If Not Date.TryParseExact(Cut(8), "yyyyMMdd", CultureInfo.InvariantCulture, DateTimeStyles.None, v) Then v = ZeroDate
-            ElseIf v = ZeroDate OrElse v = Date.MinValue OrElse v = #12/31/1899# Then
+            ElseIf v = ZeroDate OrElse v = Date.MinValue Then
                 _out.Append("00000000")
             Else
                 _out.Append(v.ToString("yyyyMMdd", CultureInfo.InvariantCulture))

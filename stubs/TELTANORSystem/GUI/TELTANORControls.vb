@@ -120,7 +120,7 @@ Namespace GUI.Controls
 
     Public Class TELTANORDateTimePicker
         Inherits DateTimePicker
-        Public Shared ReadOnly ZERO_DATE As Date = #1/1/1900#
+        Public Shared ReadOnly ZERO_DATE As Date = #12/31/1899#
         Private _editable As Boolean = True, _unEditable As Color, _saved As Color
         Private _cleared As Boolean, _format As DateTimePickerFormat, _customFormat As String
         Public Property AssociateLabel As Label : Public Property AssociateLabelAutoSize As Boolean : Public Property AssociateLabelHighlightOnFocus As Boolean
