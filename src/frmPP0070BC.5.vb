@@ -57,7 +57,7 @@ Partial Public Class frmPP0070BC
                 Try
                     Dim r As Integer = GetGridRowIndexBC(id)
                     If r <> -1 Then
-                        qgBC.Rows(r).Cells(6).Value = ssList
+                        qgBC.Rows(r).Cells(7).Value = ssList
                     End If
                 Catch ex As Exception
 
@@ -158,6 +158,7 @@ Partial Public Class frmPP0070BC
                 End If
             Next
         End With
+        Return -1
     End Function
 
 

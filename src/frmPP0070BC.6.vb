@@ -498,7 +498,7 @@ Partial Public Class frmPP0070BC
                 ' Grid rows are matched on fiscal year in column 2 and ID in column 3.
                 If GetCellValue_String(qgBC, r, 2, "", "") = FY AndAlso GetCellValue_String(qgBC, r, 3, "", "") = ID Then
                     qgBC.Rows(r).Cells(4).Value = BCH.BfchField
-                    qgBC.Rows(r).Cells(5).Value = BCH.BfchSsNo
+                    qgBC.Rows(r).Cells(6).Value = BCH.BfchSsNo
                     qgBC.Rows(r).Cells(1).Value = BCH.BfchStatus
                     qgBC.CurrentCell = qgBC.Rows(r).Cells(0)
                     ' Status "D" is marked yellow and red both in the grid and on the matching
