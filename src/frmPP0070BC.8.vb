@@ -211,7 +211,7 @@ Partial Public Class frmPP0070BC
 
         'insure presence of grid row
         gr = qgEffective.Rows(qgEffective.Rows.Count - 1)
-        If gr.Cells(1).Value Is Nothing OrElse gr.Cells(1).Value.ToString = "" Then
+        If Not gr.IsNewRow AndAlso (gr.Cells(1).Value Is Nothing OrElse gr.Cells(1).Value.ToString = "") Then
             'use this row
         Else
             Dim i As Integer

@@ -4,9 +4,10 @@ Imports TELTANORSystem.TELTANORNetBase
 ''' <summary>The BFTE Controls window as a user reaches it: the OP02 node of the main window, then its menus, keys and grids.</summary>
 Friend Module BC
 
-    ''' <summary>Opens OP02 from the main tree by Enter, in tree view; gives the window.</summary>
+    ''' <summary>Opens OP02 from the main tree by Enter, in tree view (a window a failed test left open is closed first); gives the window.</summary>
     Friend Function Open(Optional ByVal arrange As Action = Nothing) As frmPP0070BC
         App.Start()
+        App.Do(Sub() EntryPoint._PP0070BCform.Close())
         If arrange IsNot Nothing Then arrange()
         modGlobal.SettingPP0070BCTreeOrGrid = "Tree"
         App.Do(Sub()

@@ -11,6 +11,7 @@ Namespace GUI.Controls
         End Enum
 
         Private Shared _lastOutputFile As String
+        Private _editedNewRow, _adding As Boolean
         Public Property AutoTabInReadOnlyCell As Boolean : Public Property ChangeCellOnRightClick As Boolean : Public Property ColumnType As GridColumnType
         Public Property FileSaveLocation As String : Public Property GlobalGLDSYSDistrict As Object : Public Property GridBold As Boolean
         Public Property GridFont As Font : Public Property GrowingCombo As Boolean : Public Property HeaderBold As Boolean
@@ -56,8 +57,14 @@ Namespace GUI.Controls
             Return If(TypeOf v Is DBNull, Nothing, v)
         End Function
 
+        ''' <summary>Adds rows; Mono would begin an edit in an edit-on-enter grid there, before the caller fills them.</summary>
         Public Sub AddRow(ByVal count As Integer)
-            If count > 0 Then Rows.Add(count)
+            _adding = True
+            Try
+                If count > 0 Then Rows.Add(count)
+            Finally
+                _adding = False
+            End Try
         End Sub
 
         Public Sub AddRow(ByVal values() As String)
@@ -91,6 +98,55 @@ Namespace GUI.Controls
             Next
             Return w
         End Function
+
+        ''' <summary>
+        ''' Validates the editing control before the cell, as on Windows, where it is validated when the
+        ''' focus leaves it; Mono ends the edit without validating it, so the forms' handlers would not run.
+        ''' </summary>
+        Protected Overrides Sub OnCellValidating(ByVal e As DataGridViewCellValidatingEventArgs)
+            If IsCurrentCellInEditMode AndAlso EditingControl IsNot Nothing Then
+                Dim c As New ComponentModel.CancelEventArgs
+                GetType(Control).GetMethod("OnValidating", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(EditingControl, {c})
+                e.Cancel = c.Cancel
+            End If
+            If Not e.Cancel Then MyBase.OnCellValidating(e)
+        End Sub
+
+        ''' <summary>Notes an edit in the row for new records (see OnCellValidated); refuses the edits Mono begins while AddRow adds rows.</summary>
+        Protected Overrides Sub OnCellBeginEdit(ByVal e As DataGridViewCellCancelEventArgs)
+            _editedNewRow = e.RowIndex = NewRowIndex
+            e.Cancel = _adding
+            If Not e.Cancel Then MyBase.OnCellBeginEdit(e)
+        End Sub
+
+        ''' <summary>
+        ''' Mono raises CellValidated before it stores the edited value, and makes the row for new records a
+        ''' row only after the edit, dropping what was written into it before; Windows stores the value first
+        ''' and announces the row with RowsAdded. So a cell validated during an edit is validated once the
+        ''' edit is over, after a row begun in the row for new records is announced.
+        ''' </summary>
+        Protected Overrides Sub OnCellValidated(ByVal e As DataGridViewCellEventArgs)
+            If Not IsCurrentCellInEditMode Then MyBase.OnCellValidated(e) : Return
+            Dim added As Boolean = _editedNewRow
+            BeginInvoke(New Action(Sub()
+                                       If e.RowIndex >= Rows.Count OrElse Rows(e.RowIndex).IsNewRow Then Return
+                                       If added Then OnRowsAdded(New DataGridViewRowsAddedEventArgs(e.RowIndex, 1))
+                                       MyBase.OnCellValidated(e)
+                                   End Sub))
+        End Sub
+
+        ''' <summary>
+        ''' Selects the item of a combo cell's value in its editing control, as on Windows; Mono selects by the
+        ''' data source's position instead and would store the text shown when the edit ends.
+        ''' </summary>
+        Protected Overrides Sub OnEditingControlShowing(ByVal e As DataGridViewEditingControlShowingEventArgs)
+            Dim cb As ComboBox = TryCast(e.Control, ComboBox), cell As DataGridViewComboBoxCell = TryCast(CurrentCell, DataGridViewComboBoxCell)
+            If cb IsNot Nothing AndAlso cell IsNot Nothing AndAlso cell.ValueMember <> "" AndAlso cell.Value IsNot Nothing Then
+                Dim i As Integer = cb.FindStringExact(cell.Value.ToString)
+                If i >= 0 Then cb.SelectedIndex = i Else cb.SelectedValue = cell.Value
+            End If
+            MyBase.OnEditingControlShowing(e)
+        End Sub
 
         Public Sub OutputGrid()
             Dim cols As List(Of DataGridViewColumn) = VisibleColumns()
