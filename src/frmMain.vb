@@ -270,9 +270,9 @@ Public Class frmMain
     End Sub
 
     Private Sub treeMain_MouseDown(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles treeMain.MouseDown
-        ' Every press, left or right, first clears the selection. cmsCopy_Opening cancels the menu
+        ' A press clears the selection; a right press selects the node under it. cmsCopy_Opening cancels the menu
         ' while nothing is selected.
-        treeMain.SelectedNode = Nothing
+        treeMain.SelectedNode = If(e.Button = MouseButtons.Right, treeMain.GetNodeAt(e.Location), Nothing)
 
         ' A press on the expand/collapse glyph is recorded here.
         If treeMain.HitTest(e.Location).Location = TreeViewHitTestLocations.PlusMinus Then
@@ -2057,7 +2057,7 @@ Public Class frmMain
         Try
 
             treeMain.ContextMenuStrip = Nothing
-            FilePathName = "C:\TELTANORInternal.int"
+            FilePathName = "TELTANORInternal.int"
 
             If FileIO.FileSystem.FileExists(FilePathName) Then
                 If FileIO.FileSystem.ReadAllText(FilePathName) = "TELTANOR_INTERNAL_BUTTONS_INITIALIZE" Then

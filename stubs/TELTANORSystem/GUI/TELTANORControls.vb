@@ -1,15 +1,16 @@
 ' Stand-in for the absent TELTANORSystem framework: label, text box, check box, combo box and date picker controls.
 Imports TELTANORSystem.ConstantsAndStructures.TELTANOREnumerations
+Imports TELTANORSystem.TELTANORNetBase
 
 Namespace GUI.Controls
 
     Friend Module EditLock
         Friend Sub PaintEditable(ByVal c As Control, ByVal editable As Boolean, ByVal unEditable As Color, ByRef saved As Color)
             If editable Then
-                If Not saved.IsEmpty Then c.BackColor = saved : saved = Color.Empty
+                If Not saved.IsEmpty Then RequiredFieldsHighlighter.SetColor(c, saved) : saved = Color.Empty
             ElseIf Not unEditable.IsEmpty Then
-                If saved.IsEmpty Then saved = c.BackColor
-                c.BackColor = unEditable
+                If saved.IsEmpty Then saved = RequiredFieldsHighlighter.PlainColor(c)
+                RequiredFieldsHighlighter.SetColor(c, unEditable)
             End If
         End Sub
         Friend Function BlocksMouse(ByRef m As Message, ByVal editable As Boolean, ByVal c As Control) As Boolean

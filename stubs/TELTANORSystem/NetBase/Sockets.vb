@@ -23,10 +23,14 @@ Namespace TELTANORNetBase
             SendCommand(sci.TaskInfo, sci)
         End Sub
 
+        ''' <summary>Sends one request; unless the callback's SuppressStatus asks for quiet (it holds for this request only), its progress is reported to the status callback.</summary>
         Public Sub SendCommand(ByVal sti As ServerTaskInfo, ByVal sci As ServerCommandInfo)
             Dim packets As List(Of StandInServer.Reply) = StandInServer.Handle(sti, sci, ServerDataType)
             Dim cb As MySocketCallBack = TELTANORGlobal._SocketCallBack
-            StandInServer.Post(Sub() cb.Deliver(Me, sti, sci, packets))
+            Dim status As MyServerStatusCallBack = If(cb.SuppressStatus, Nothing, TELTANORGlobal._StatusCallBack)
+            cb.SuppressStatus = False
+            If status IsNot Nothing Then status.Report(0, "Request sent to " & Trim(sti.Task_Module))
+            StandInServer.Post(Sub() cb.Deliver(Me, sti, sci, packets, status))
         End Sub
 
     End Class
@@ -58,12 +62,14 @@ Namespace TELTANORNetBase
         End Sub
 
         ''' <summary>Raises the reply packets of one request: a timeout when the server gave none.</summary>
-        Friend Sub Deliver(ByVal proxy As TELTANORSocketProxy, ByVal sti As ServerTaskInfo, ByVal sci As ServerCommandInfo, ByVal packets As List(Of StandInServer.Reply))
+        Friend Sub Deliver(ByVal proxy As TELTANORSocketProxy, ByVal sti As ServerTaskInfo, ByVal sci As ServerCommandInfo, ByVal packets As List(Of StandInServer.Reply), ByVal status As MyServerStatusCallBack)
             If packets Is Nothing Then
                 RaiseEvent NotifyServerTimeout(proxy)
+                If status IsNot Nothing Then status.Report(100, "No reply")
                 Return
             End If
-            For Each p As StandInServer.Reply In packets
+            For i As Integer = 0 To packets.Count - 1
+                Dim p As StandInServer.Reply = packets(i)
                 Dim MH As New TELTANORSocketProxy.MessageHeaderNET With {.strTask_App = sti.Task_App, .strTask_Module = sti.Task_Module, .strTask_Task = sti.Task_Task,
                     .strCmd = If(p.Cmd, sci.Command), .strOption = If(p.CmdOption, sci.CommandOption), .strStatus = p.Status, .strRec_Size = CStr(Math.Max(p.RecSize, 1))}
                 If Caching = CACHING_MODE.CACHE_RECORDS Then
@@ -72,6 +78,7 @@ Namespace TELTANORNetBase
                 Else
                     RaiseEvent NotifyProcessCommand(proxy, MH, p.Info, TELTANORSocketProxy.ServerRequestStatus.Completed)
                 End If
+                If status IsNot Nothing Then status.Report((i + 1) * 100 \ packets.Count, "Received reply " & (i + 1) & " of " & packets.Count)
             Next
         End Sub
 

@@ -35,6 +35,8 @@ Namespace TELTANORNetBase
             _message = New ToolStripStatusLabel With {.Spring = True, .TextAlign = ContentAlignment.MiddleLeft, .Visible = b1}
             _mode = New ToolStripStatusLabel With {.Visible = b2, .BorderSides = ToolStripStatusLabelBorderSides.Left}
             _progress = New ToolStripProgressBar With {.Visible = False}
+            ' Its form disposes it; Mono's finalizer would dispose the drawn bar again after the display is gone.
+            GC.SuppressFinalize(_progress)
             strip.Items.AddRange(New ToolStripItem() {_message, _mode,
                 New ToolStripStatusLabel(TELTANORClass.UserName) With {.Visible = b3}, _progress,
                 New ToolStripStatusLabel(TELTANORClass.UserDiNo) With {.Visible = b5},
@@ -59,20 +61,37 @@ Namespace TELTANORNetBase
     End Class
 
     Public Class TELTANORFormPrinter
-        ''' <summary>Writes an image of the window to a PNG file and says where.</summary>
+        ''' <summary>Writes an image of the window as the screen shows it to a PNG file and says where.</summary>
         Public Shared Sub PrintForm(ByVal f As Form, ByVal b1 As Boolean, ByVal b2 As Boolean)
             Dim file As String = Path.Combine(Path.GetTempPath, f.Name & "-" & Now.ToString("yyyyMMdd-HHmmss") & ".png")
-            Using bmp As New Bitmap(Math.Max(f.Width, 1), Math.Max(f.Height, 1))
-                f.DrawToBitmap(bmp, New Rectangle(Point.Empty, bmp.Size))
+            Dim r As Rectangle = f.RectangleToScreen(f.ClientRectangle)
+            For Each m As ToolStripDropDownItem In f.Controls.OfType(Of MenuStrip).SelectMany(Function(s) s.Items.OfType(Of ToolStripDropDownItem))
+                m.HideDropDown()
+            Next
+            Application.DoEvents()
+            f.Refresh()
+            Using bmp As New Bitmap(Math.Max(r.Width, 1), Math.Max(r.Height, 1)), g As Graphics = Graphics.FromImage(bmp)
+                g.CopyFromScreen(r.Location, Point.Empty, bmp.Size)
                 bmp.Save(file, Imaging.ImageFormat.Png)
             End Using
             MessageBox.Show("The window was printed to " & file, TELTANORGlobal.ApplicationFriendlyName, MessageBoxButtons.OK, MessageBoxIcon.Information)
         End Sub
     End Class
 
+    ''' <summary>Colours a window's required fields; a coloured field keeps the colour until cleared, whatever colour the window gives it meanwhile.</summary>
     Public Class RequiredFieldsHighlighter
         Private Shared ReadOnly _forms As New Dictionary(Of Form, Control())
         Private Shared ReadOnly _colors As New Dictionary(Of Control, Color)
+
+        ''' <summary>The colour a field shows when not highlighted.</summary>
+        Friend Shared Function PlainColor(ByVal c As Control) As Color
+            Return If(_colors.ContainsKey(c), _colors(c), c.BackColor)
+        End Function
+
+        ''' <summary>Gives a field a colour, kept behind the highlight while it lasts.</summary>
+        Friend Shared Sub SetColor(ByVal c As Control, ByVal value As Color)
+            If _colors.ContainsKey(c) Then _colors(c) = value Else c.BackColor = value
+        End Sub
 
         Public Shared Sub RegisterForm(ByVal f As Form, ByVal controls() As Control)
             _forms(f) = If(controls, New Control() {})
