@@ -39,7 +39,7 @@ Public NotInheritable Class App
     ''' <summary>The program as one shared run: started once, its data reset before each test.</summary>
     Public Shared Sub Start()
         SyncLock _dialogs
-            If _ui Is Nothing Then StartProgram(New String() {}, Function() EntryPoint._mainForm.Visible)
+            If _ui Is Nothing Then StartProgram(New String() {}, Function() EntryPoint._mainForm.Visible AndAlso EntryPoint._mainForm.treeMain.Nodes.Count > 0)
         End SyncLock
         StandInServer.Reset()
     End Sub
