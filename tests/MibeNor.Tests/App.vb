@@ -100,6 +100,30 @@ Public NotInheritable Class App
         Return Taken()
     End Function
 
+    ''' <summary>Opens a window from its node as a user does: selects the node in the main window's tree and presses Enter.</summary>
+    Public Shared Sub OpenNode(ByVal masterFileId As String)
+        [Do](Sub()
+                 Dim m As frmMain = EntryPoint._mainForm
+                 m.treeMain.SelectedNode = Nodes(m.treeMain.Nodes).First(Function(n) Trim(TryCast(n, LinkNode)?.MasterFileID) = masterFileId)
+                 Raise(m, "OnKeyUp", New KeyEventArgs(Keys.Enter))
+             End Sub)
+    End Sub
+
+    ''' <summary>All nodes below a tree's nodes, depth first.</summary>
+    Public Shared Function Nodes(ByVal c As TreeNodeCollection) As IEnumerable(Of TreeNode)
+        Return c.Cast(Of TreeNode).SelectMany(Function(n) {n}.Concat(Nodes(n.Nodes)))
+    End Function
+
+    ''' <summary>Raises a control's event through its protected On... method, as the user's input does.</summary>
+    Public Shared Sub Raise(ByVal target As Object, ByVal onMethod As String, ByVal e As EventArgs)
+        target.GetType.GetMethod(onMethod, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public, Nothing, {e.GetType}, Nothing).Invoke(target, {e})
+    End Sub
+
+    ''' <summary>A panel of a window's status strip: 0 the message, 1 the mode.</summary>
+    Public Shared Function Status(ByVal f As Form, Optional ByVal panel As Integer = 0) As String
+        Return [Get](Function() f.Controls.OfType(Of StatusStrip).First(Function(s) s.Name = "TELTANORStatusStrip").Items(panel).Text)
+    End Function
+
     ''' <summary>Waits until a condition, read on the UI thread, holds.</summary>
     Public Shared Function WaitFor(ByVal condition As Func(Of Boolean)) As Boolean
         For i As Integer = 1 To 100

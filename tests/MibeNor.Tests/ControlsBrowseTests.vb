@@ -1,4 +1,3 @@
-Imports System.Reflection
 Imports TELTANORSystem.TELTANORNetBase
 
 ''' <summary>The BFTE Controls window as a user reaches it: the OP02 node of the main window, then its menus, keys and grids.</summary>
@@ -10,21 +9,10 @@ Friend Module BC
         App.Do(Sub() EntryPoint._PP0070BCform.Close())
         If arrange IsNot Nothing Then arrange()
         modGlobal.SettingPP0070BCTreeOrGrid = "Tree"
-        App.Do(Sub()
-                   Dim m As frmMain = EntryPoint._mainForm
-                   m.treeMain.SelectedNode = m.treeMain.Nodes(0).Nodes.Cast(Of TreeNode).First(Function(n) TryCast(n, LinkNode)?.MasterFileID = "OP02")
-                   Raise(m, "OnKeyUp", New KeyEventArgs(Keys.Enter))
-               End Sub)
+        ' The start's default layout: under Mono each reopening scales the saved splitters down a little.
+        modGlobal.SettingsPP0070BCSplitter1 = "114" : modGlobal.SettingsPP0070BCSplitter2 = "144" : modGlobal.SettingsPP0070BCSplitter3 = "236"
+        App.OpenNode("OP02")
         Return EntryPoint._PP0070BCform
-    End Function
-
-    ''' <summary>Raises a control's event through its protected On... method, as the user's action does.</summary>
-    Friend Sub Raise(ByVal target As Object, ByVal onMethod As String, ByVal e As EventArgs)
-        target.GetType.GetMethod(onMethod, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public, Nothing, {e.GetType}, Nothing).Invoke(target, {e})
-    End Sub
-
-    Friend Function Status(ByVal f As Form) As String
-        Return f.Controls.OfType(Of StatusStrip).First(Function(s) s.Name = "TELTANORStatusStrip").Items(0).Text
     End Function
 
     ''' <summary>Leaf texts of the tree, depth first.</summary>
@@ -40,7 +28,7 @@ Friend Module BC
     Friend Sub ShowFromTree(ByVal f As frmPP0070BC, ByVal id As String)
         Dim n As TreeNode = f.tvBC.Nodes.Cast(Of TreeNode).SelectMany(Function(x) Flat(x)).First(Function(x) x.Text.StartsWith(id))
         f.tvBC.SelectedNode = n
-        Raise(f.tvBC, "OnNodeMouseDoubleClick", New TreeNodeMouseClickEventArgs(n, MouseButtons.Left, 2, 0, 0))
+        App.Raise(f.tvBC, "OnNodeMouseDoubleClick", New TreeNodeMouseClickEventArgs(n, MouseButtons.Left, 2, 0, 0))
     End Sub
 
     Friend Function Flat(ByVal n As TreeNode) As IEnumerable(Of TreeNode)
@@ -72,7 +60,7 @@ Public Class ControlsBrowseTests
                End Sub)
         f = BC.Open(Sub() StandInServer.WriteLines("PERPAY.M_BFTE_SYS_PARMS", {}))
         App.Do(Sub()
-                   Assert.Equal("There is no BFTE System Parms record for District 7 and year 2024", BC.Status(f))
+                   Assert.Equal("There is no BFTE System Parms record for District 7 and year 2024", App.Status(f))
                    Assert.Equal({False, False, False}, {f.tsbAdd.Enabled, f.tsbChange.Enabled, f.tsbDelete.Enabled})
                    Assert.Equal(5, f.qgBC.RowCount)
                    f.Close()
@@ -92,20 +80,20 @@ Public Class ControlsBrowseTests
                    f.tsmLoadFromYear.PerformClick()
                    Assert.Equal(5, BC.Leaves(f.tvBC.Nodes).Count)
                    f.tstID.Text = "x1"
-                   BC.Raise(f.tstID, "OnKeyUp", New KeyEventArgs(Keys.Enter))
-                   Assert.Equal("ID must be numeric", BC.Status(f))
+                   App.Raise(f.tstID, "OnKeyUp", New KeyEventArgs(Keys.Enter))
+                   Assert.Equal("ID must be numeric", App.Status(f))
                    f.tstID.Text = "5"
-                   BC.Raise(f.tstID, "OnKeyUp", New KeyEventArgs(Keys.Enter))
+                   App.Raise(f.tstID, "OnKeyUp", New KeyEventArgs(Keys.Enter))
                    Assert.StartsWith("00000005", f.tvBC.SelectedNode.Text)
                    Assert.Equal({"00000005", "D", "True"}, {f.qtbID.Text, f.qtbStatus.Text, f.qlDeleted.Visible.ToString})
                    Assert.Equal({False, False}, {f.tsbChange.Enabled, f.tsbDelete.Enabled})
                    f.qtbFY.Text = "25"
                    f.tsmLoadFromYear.PerformClick()
-                   Assert.Equal("no BFTE control headers found", BC.Status(f))
+                   Assert.Equal("no BFTE control headers found", App.Status(f))
                    Assert.Equal({0, False}, {f.qgBC.RowCount, f.tsbAdd.Enabled})
                    f.qtbFY.Text = ""
                    f.tsmLoadFromYear.PerformClick()
-                   Assert.Equal("Please enter the Fiscal year", BC.Status(f))
+                   Assert.Equal("Please enter the Fiscal year", App.Status(f))
                    f.Close()
                End Sub)
     End Sub
@@ -123,7 +111,7 @@ Public Class ControlsBrowseTests
                    Assert.Equal({"13.2500", "13.2500"}, {f.qtbHistoryTotal.Text, f.qtbProjectedTotal.Text})
                    Assert.Equal({True, True}, {f.tsbChange.Enabled, f.tsbDelete.Enabled})
                    f.tsmShowGrid.PerformClick()
-                   BC.Raise(f.qgBC, "OnCellContentClick", New DataGridViewCellEventArgs(0, 3))
+                   App.Raise(f.qgBC, "OnCellContentClick", New DataGridViewCellEventArgs(0, 3))
                    Assert.Equal({"00000004", "Food services - cafeteria staff"}, {f.qtbID.Text, f.qtbDesc.Text})
                    Assert.Equal({"07/01/2023", "7.6250"}, {BC.Cells(f.qgHistory, 3).Last, f.qtbHistoryTotal.Text})
                    f.tsmShowTree.PerformClick()
@@ -136,14 +124,14 @@ Public Class ControlsBrowseTests
         Dim f As frmPP0070BC = BC.Open()
         App.Do(Sub()
                    f.tsmFTESummary.PerformClick()
-                   Assert.Equal("Please select a control header first", BC.Status(f))
+                   Assert.Equal("Please select a control header first", App.Status(f))
                    BC.ShowFromTree(f, "00000001")
                    For Each c In {New With {.From = #6/1/2023#, .To = #9/30/2023#, .Msg = "Please enter a From date within the Fiscal year"},
                                   New With {.From = #10/1/2023#, .To = #9/30/2023#, .Msg = "To date cannot be earlier than From date"},
                                   New With {.From = #10/1/2023#, .To = #7/1/2024#, .Msg = "Please enter a To date within the Fiscal year"}}
                        f.qdpFTEDateFrom.Value = c.From : f.qdpFTEDateTo.Value = c.To
                        f.tsmFTESummary.PerformClick()
-                       Assert.Equal(c.Msg, BC.Status(f))
+                       Assert.Equal(c.Msg, App.Status(f))
                    Next
                    f.qdpFTEDateFrom.Value = #9/1/2023# : f.qdpFTEDateTo.Value = #2/15/2024#
                    With f.UcColumns1
@@ -199,12 +187,12 @@ Public Class ControlsBrowseTests
         Dim f As frmPP0070BC = BC.Open()
         App.Do(Sub()
                    f.qac1.ClipText = "063000???????"
-                   BC.Raise(f.qac1, "OnValidating", New ComponentModel.CancelEventArgs)
+                   App.Raise(f.qac1, "OnValidating", New ComponentModel.CancelEventArgs)
                    Assert.StartsWith("00000004", f.tvBC.SelectedNode.Text)
                    Assert.Equal(3, f.qgBC.CurrentCell.RowIndex)
                    f.tsmAdd.PerformClick()
                    f.qac1.ClipText = "111234???????"
-                   BC.Raise(f.qac1, "OnValidating", New ComponentModel.CancelEventArgs)
+                   App.Raise(f.qac1, "OnValidating", New ComponentModel.CancelEventArgs)
                    Assert.Equal("111234", f.qtbFundProgram.Text)
                    f.Close()
                End Sub)

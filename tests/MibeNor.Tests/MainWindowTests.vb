@@ -1,6 +1,5 @@
 Imports System.Drawing
 Imports System.IO
-Imports System.Reflection
 Imports System.Runtime.CompilerServices
 Imports System.Threading
 Imports TELTANORSystem.TELTANORNetBase
@@ -40,7 +39,7 @@ Public Class MainWindowTests
                      File.Delete("TELTANORInternal.int")
                      Dim node As TreeNode = App.Get(Function() M.treeMain.Nodes(0).Nodes(1))
                      Dim shown = Function(b As MouseButtons) App.Get(Function()
-                                                                          Raise(M.treeMain, "OnMouseDown", New MouseEventArgs(b, 1, node.Bounds.X + 5, node.Bounds.Y + 5, 0))
+                                                                          App.Raise(M.treeMain, "OnMouseDown", New MouseEventArgs(b, 1, node.Bounds.X + 5, node.Bounds.Y + 5, 0))
                                                                           M.cmsCopy.Show(M.treeMain, node.Bounds.Location)
                                                                           Dim visible As Boolean = M.cmsCopy.Visible
                                                                           M.cmsCopy.Close()
@@ -117,9 +116,9 @@ Public Class MainWindowTests
         Dim sp As frmPP0070SP = Open("OP01", Function() EntryPoint._PP0070SPform)
         Dim colours = Function() App.Get(Function() sp.qtbNextID.BackColor.Name & " " & sp.UcFieldMnemonics1.BackColor.Name)
         Dim lit As String = colours()
-        App.Do(Sub() Raise(sp, "OnKeyUp", New KeyEventArgs(Keys.Control Or Keys.H)))
+        App.Do(Sub() App.Raise(sp, "OnKeyUp", New KeyEventArgs(Keys.Control Or Keys.H)))
         Dim cleared As String = colours()
-        App.Do(Sub() Raise(sp, "OnKeyUp", New KeyEventArgs(Keys.Control Or Keys.H)))
+        App.Do(Sub() App.Raise(sp, "OnKeyUp", New KeyEventArgs(Keys.Control Or Keys.H)))
         Dim litAgain As String = colours()
         App.Do(Sub()
                    sp.tsmClose.PerformClick()
@@ -172,19 +171,11 @@ Public Class MainWindowTests
         Assert.True(App.WaitFor(Function() M.treeMain.Nodes.Count > 0), "the main window did not load")
     End Sub
 
-    ''' <summary>Opens the tree node of a window as a user does (select it, press Enter) and gives the window.</summary>
+    ''' <summary>Opens the tree node of a window as a user does and gives the window.</summary>
     Private Shared Function Open(Of T As Form)(ByVal masterFileId As String, ByVal window As Func(Of T)) As T
-        App.Do(Sub()
-                   M.treeMain.SelectedNode = M.treeMain.Nodes(0).Nodes.Cast(Of TreeNode).SelectMany(Function(n) {n}.Concat(n.Nodes.Cast(Of TreeNode))).First(Function(n) CType(n, LinkNode).MasterFileID = masterFileId)
-                   Raise(M, "OnKeyUp", New KeyEventArgs(Keys.Enter))
-               End Sub)
+        App.OpenNode(masterFileId)
         Return window()
     End Function
-
-    ''' <summary>Raises a control's event as its input would (OnKeyUp, OnMouseDown ...).</summary>
-    Private Shared Sub Raise(ByVal c As Control, ByVal method As String, ByVal e As EventArgs)
-        GetType(Control).GetMethod(method, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, {e})
-    End Sub
 
     ''' <summary>Presses a button of the dialog the program shows (a child run has no App watcher).</summary>
     Private Shared Sub Press(ByVal button As String)

@@ -3,26 +3,14 @@ Imports TELTANORSystem.TELTANORNetBase
 ''' <summary>The report windows (nodes OP03-OP08) as frmMain opens them: submit, checks, script, presets, columns.</summary>
 Public Class ReportTests
 
-    ''' <summary>Opens a module window from its tree node as a user does: select the node, press Enter.</summary>
+    ''' <summary>Opens a module window from its tree node as a user does.</summary>
     Private Shared Sub Open(ByVal id As String)
         App.Start()
-        App.Do(Sub()
-                   Dim m As frmMain = EntryPoint._mainForm
-                   m.treeMain.SelectedNode = Nodes(m.treeMain.Nodes).First(Function(n) Trim(TryCast(n, LinkNode)?.MasterFileID) = id)
-                   GetType(Control).GetMethod("OnKeyUp", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(m, {New KeyEventArgs(Keys.Enter)})
-               End Sub)
+        App.OpenNode(id)
     End Sub
-
-    Private Shared Function Nodes(ByVal c As TreeNodeCollection) As IEnumerable(Of TreeNode)
-        Return c.Cast(Of TreeNode).SelectMany(Function(n) {n}.Concat(Nodes(n.Nodes)))
-    End Function
 
     Private Shared Function Click(ByVal item As ToolStripItem, ParamArray answers() As String) As List(Of String)
         Return App.Do(Sub() item.PerformClick(), answers)
-    End Function
-
-    Private Shared Function Status(ByVal f As Form) As String
-        Return App.Get(Function() f.Controls.OfType(Of StatusStrip).First.Items(0).Text)
     End Function
 
     Private Shared Function Script() As String
@@ -53,7 +41,7 @@ Public Class ReportTests
                    f.PP0700.UcAccountClassMasks1.qac1.ClipText = "012345???????"
                End Sub)
         Assert.Equal({"Launch Job: Job launched: 0000004701"}, Click(f.SubmitToolStripMenuItem))
-        Assert.Equal("Last Job 0000004701", Status(f))
+        Assert.Equal("Last Job 0000004701", App.Status(f))
         Assert.StartsWith("0000004701PP0700ST.!PJSCH.!PACT", StandInServer.ReadLines("JOBS").Last)
         Assert.Contains(" !JOB PP0700 0000004701 DISTRICT 07 SITE 0001 YEAR 24" & vbLf & " !RUN PP0700" & vbLf & " TITLE=Lakeside listing" & vbLf & " FY=24" & vbLf & " EFFECTIVE=03152024" & vbLf & " SORT=3" & vbLf & " MASK=012345???????" & vbLf & " MASK=?????????????", Script().Replace(vbCrLf, vbLf))
         App.Do(Sub() f.Close())
@@ -66,7 +54,7 @@ Public Class ReportTests
                                                 fill()
                                                 submit.PerformClick()
                                             End Sub))
-                        Return Status(f)
+                        Return App.Status(f)
                     End Function
         Open("OP03")
         Dim a As frmPP0700 = EntryPoint._PP0700form
@@ -215,7 +203,7 @@ Public Class ReportTests
                    r.PCL100.qcboSortBy.SelectedIndex = 1
                End Sub)
         Assert.Equal({"Launch Job: Job launched: 0000004701"}, Click(r.SubmitToolStripMenuItem))
-        Assert.Equal("Last Job 0000004701", Status(r))
+        Assert.Equal("Last Job 0000004701", App.Status(r))
         Assert.Contains(" TITLE=Payables" & vbLf & " REFFROM=00000100" & vbLf & " REFTO=00000200" & vbLf & " PAYTO=00000009" & vbLf & " SORT=2", Script().Replace(vbCrLf, vbLf))
         Click(r.SavePresetsToolStripMenuItem)
         Click(r.ClearScreenToolStripMenuItem)

@@ -1,4 +1,3 @@
-Imports System.Reflection
 Imports TELTANORSystem.GUI.Controls
 Imports TELTANORSystem.TELTANORNetBase
 
@@ -10,28 +9,17 @@ Public Class SystemParametersTests
         If fresh Then App.Start()
         App.Do(Sub()
                    If EntryPoint._PP0070SPform.Visible Then EntryPoint._PP0070SPform.Close()
-                   Dim m As frmMain = EntryPoint._mainForm
-                   m.treeMain.SelectedNode = Nodes(m.treeMain.Nodes).First(Function(n) TypeOf n Is LinkNode AndAlso CType(n, LinkNode).MasterFileID = "OP01")
-                   Raise(m, "OnKeyUp", New KeyEventArgs(Keys.Enter))
                End Sub)
+        App.OpenNode("OP01")
         Assert.True(App.Get(Function() EntryPoint._PP0070SPform.Visible), "the window opens")
         Return EntryPoint._PP0070SPform
     End Function
 
-    Private Shared Function Nodes(ByVal c As TreeNodeCollection) As IEnumerable(Of TreeNode)
-        Return c.Cast(Of TreeNode).SelectMany(Function(n) {n}.Concat(Nodes(n.Nodes)))
-    End Function
-
-    ''' <summary>Raises a control's event as the user's action does (its On... method).</summary>
-    Private Shared Sub Raise(ByVal c As Control, ByVal method As String, ByVal e As EventArgs)
-        c.GetType.GetMethod(method, BindingFlags.NonPublic Or BindingFlags.Instance, Nothing, {e.GetType}, Nothing).Invoke(c, {e})
-    End Sub
-
     ''' <summary>Types a value into a text box and leaves it.</summary>
     Private Shared Sub Type(ByVal tb As TextBox, ByVal value As String)
         tb.Text = value
-        Raise(tb, "OnValidating", New ComponentModel.CancelEventArgs)
-        Raise(tb, "OnValidated", EventArgs.Empty)
+        App.Raise(tb, "OnValidating", New ComponentModel.CancelEventArgs)
+        App.Raise(tb, "OnValidated", EventArgs.Empty)
     End Sub
 
     ''' <summary>Types the mnemonics into the first boxes of the account-class field linkage.</summary>
@@ -39,10 +27,6 @@ Public Class SystemParametersTests
         Dim boxes As List(Of TELTANORTextBox) = App.Controls(Of TELTANORTextBox)(f.UcFieldMnemonics1).OrderBy(Function(b) b.TabIndex).ToList
         For i As Integer = 0 To values.Length - 1 : Type(boxes(i), values(i)) : Next
     End Sub
-
-    Private Shared Function Status(ByVal f As frmPP0070SP, Optional ByVal panel As Integer = 0) As String
-        Return App.Get(Function() App.Controls(Of StatusStrip)(f).First.Items(panel).Text)
-    End Function
 
     ''' <summary>The screen's values in one line: FY, mnemonics, sample, heading, prompt, next ID, checked boxes.</summary>
     Private Shared Function Shown(ByVal f As frmPP0070SP) As String
@@ -57,7 +41,7 @@ Public Class SystemParametersTests
 
     ''' <summary>Mode text; Next ID, a flag box, the linkage, FY editable; LoadFromYear shown; Delete, Save enabled.</summary>
     Private Shared Function State(ByVal f As frmPP0070SP) As String
-        Return Status(f, 1) & App.Get(Function() String.Join("|", "", f.qtbNextID.Editable, f.qchkLockPos.Editable, f.UcFieldMnemonics1.Enabled, f.qtbFY.Editable,
+        Return App.Status(f, 1) & App.Get(Function() String.Join("|", "", f.qtbNextID.Editable, f.qchkLockPos.Editable, f.UcFieldMnemonics1.Enabled, f.qtbFY.Editable,
                                                               f.tsmLoadFromYear.Available, f.tsmDelete.Enabled, f.tsbSaveAndStay.Enabled))
     End Function
 
@@ -85,7 +69,7 @@ Public Class SystemParametersTests
         Assert.Equal(STORED24, Shown(f))
         Assert.Equal(#2/1/2024#.ToShortDateString & " 2:00:00 AM BATCH", Synch(f))
         Load(f, "25")
-        Assert.Equal("no record found", Status(f))
+        Assert.Equal("no record found", App.Status(f))
         Assert.Equal("25||aabbbb||||", Shown(f))
         App.Do(Sub() f.Close())
     End Sub
@@ -97,10 +81,10 @@ Public Class SystemParametersTests
         Assert.Equal("Add|True|True|True|True|True|False|True", State(f))
         App.Do(Sub() f.tsmInspect.PerformClick())
         Assert.Equal("Inspect|False|False|False|True|True|True|False", State(f))
-        App.Do(Sub() Raise(f.qchkLockPos, "OnClick", EventArgs.Empty))
+        App.Do(Sub() App.Raise(f.qchkLockPos, "OnClick", EventArgs.Empty))
         App.Do(Sub() f.tsmChange.PerformClick())
         Assert.Equal("Change|True|True|True|True|False|False|True", State(f))
-        App.Do(Sub() Raise(f.qchkLockPos, "OnClick", EventArgs.Empty))
+        App.Do(Sub() App.Raise(f.qchkLockPos, "OnClick", EventArgs.Empty))
         Assert.True(App.Get(Function() f.qchkLockPos.Checked), "a click in Inspect leaves a box, one in Change ticks it")
         App.Do(Sub() f.Close())
     End Sub
@@ -114,11 +98,11 @@ Public Class SystemParametersTests
                    Link(f, "FUND", "PROG", "OBJ")
                    Type(f.qtbFieldHeading, "Fund/Prog/Obj")
                    Type(f.qtbNextID, "12")
-                   Raise(f.qchkLockPos, "OnClick", EventArgs.Empty)
-                   Raise(f.qchkResetSync, "OnClick", EventArgs.Empty)
+                   App.Raise(f.qchkLockPos, "OnClick", EventArgs.Empty)
+                   App.Raise(f.qchkResetSync, "OnClick", EventArgs.Empty)
                    f.tsmSaveAndStay.PerformClick()
                End Sub)
-        Assert.Equal("Inspect", Status(f, 1))
+        Assert.Equal("Inspect", App.Status(f, 1))
         Assert.Equal("24|FUND,PROG,OBJ|aabbbbcccc|Fund/Prog/Obj|Fund/Prog|00000012|ControlsRequireSchedule,CtlReqRange,EnforceBfte,LockPos,RequireDesc,UseFteAdj", Shown(f))
         Assert.Equal("", Synch(f))
         Assert.Equal("JPARKER", App.Get(Function() f.qlLastPp0020Id.Text))
@@ -152,9 +136,9 @@ Public Class SystemParametersTests
         Load(f, "24")
         Assert.Equal({"Delete BFTE System Parms: Delete succeeded"}, App.Do(Sub() f.tsmDelete.PerformClick(), "Clear the values on this screen"))
         Assert.Equal("24||aabbbb||||", Shown(f))
-        Assert.Equal("Inspect", Status(f, 1))
+        Assert.Equal("Inspect", App.Status(f, 1))
         Load(f, "24")
-        Assert.Equal("no record found", Status(f))
+        Assert.Equal("no record found", App.Status(f))
         App.Do(Sub() f.Close())
     End Sub
 
@@ -167,7 +151,7 @@ Public Class SystemParametersTests
                End Sub)
         Assert.Equal("aaaabbb", App.Get(Function() f.qlSample.Text))
         App.Do(Sub() Link(f, "OBJ", "SITE", "XYZ", "ABC"))
-        Assert.Equal("Not a defined field mnemonic:  XYZ, ABC", Status(f))
+        Assert.Equal("Not a defined field mnemonic:  XYZ, ABC", App.Status(f))
         App.Do(Sub() Type(f.qtbNextID, "6"))
         Assert.Equal("00000006", App.Get(Function() f.qtbNextID.Text))
         App.Do(Sub() f.qtbNextID.Text = "123456789")
@@ -183,10 +167,10 @@ Public Class SystemParametersTests
                                                               f.qtbFY.Text = fy
                                                               f.tsmSaveAndStay.PerformClick()
                                                           End Sub)
-                                                   Return Status(f)
+                                                   Return App.Status(f)
                                                End Function
         Load(f, "")
-        Assert.Equal("Please enter the year", Status(f))
+        Assert.Equal("Please enter the year", App.Status(f))
         App.Do(Sub() f.tsmAdd.PerformClick())
         Assert.Equal("The Fiscal year must be entered", saved(""))
         Assert.Equal("At least one acctclass field linkage value must be entered", saved("25"))
@@ -194,9 +178,9 @@ Public Class SystemParametersTests
         Assert.Equal("Undefined field mnemonic: XYZ, ABC", saved("25"))
         App.Do(Sub() Link(f, "FUND", "PROG", ""))
         Assert.Equal("The Next ID must be entered", saved("25"))
-        Assert.Equal("Add", Status(f, 1))
+        Assert.Equal("Add", App.Status(f, 1))
         Load(f, "25")
-        Assert.Equal("no record found", Status(f))
+        Assert.Equal("no record found", App.Status(f))
         App.Do(Sub() f.Close())
     End Sub
 

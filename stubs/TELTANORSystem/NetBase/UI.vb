@@ -68,6 +68,7 @@ Namespace TELTANORNetBase
             For Each m As ToolStripDropDownItem In f.Controls.OfType(Of MenuStrip).SelectMany(Function(s) s.Items.OfType(Of ToolStripDropDownItem))
                 m.HideDropDown()
             Next
+            f.Activate()
             Application.DoEvents()
             f.Refresh()
             Using bmp As New Bitmap(Math.Max(r.Width, 1), Math.Max(r.Height, 1)), g As Graphics = Graphics.FromImage(bmp)
