@@ -171,8 +171,8 @@ Public Class ControlsBrowseTests
                                                   Assert.Equal(0, f.TabControl1.SelectedIndex)
                                                   f.tsmGO_Headers.PerformClick()
                                               End Sub)
-        Dim file As String = TELTANORSystem.GUI.Controls.TELTANORGridNET.LastOutputFile
-        Assert.Equal({"Grid output: The grid was written to " & file}, shown)
+        Assert.StartsWith("Grid output: The grid was written to ", shown.Single)
+        Dim file As String = shown(0).Substring("Grid output: The grid was written to ".Length)
         Assert.Equal("View,St,FY,ID,Key Field,SS,Ranges", IO.File.ReadAllLines(file)(0))
         Assert.Equal("View,D,24,00000005,064000,02,02(0001 - 0010)", IO.File.ReadAllLines(file)(5))
         App.Do(Sub()

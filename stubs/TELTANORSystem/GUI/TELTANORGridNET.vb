@@ -10,7 +10,6 @@ Namespace GUI.Controls
             TransactionGrid
         End Enum
 
-        Private Shared _lastOutputFile As String
         Private _editedNewRow, _adding As Boolean
         Public Property AutoTabInReadOnlyCell As Boolean : Public Property ChangeCellOnRightClick As Boolean : Public Property ColumnType As GridColumnType
         Public Property FileSaveLocation As String : Public Property GlobalGLDSYSDistrict As Object : Public Property GridBold As Boolean
@@ -20,12 +19,6 @@ Namespace GUI.Controls
         Public Property JustCalculateNoOfPages As Boolean : Public Property Persistence As Boolean : Public Property PresetNewAccountClassColumnWithWildCards As Boolean
         Public Property ProcessBackTabKeyPressed As Boolean : Public Property RowHeight As Integer : Public Property SmartCombo As Boolean
         Public Property WordWrap As Boolean
-
-        Public Shared ReadOnly Property LastOutputFile As String
-            Get
-                Return _lastOutputFile
-            End Get
-        End Property
 
         Public Property AllowAddNew As Boolean
             Get
@@ -156,9 +149,9 @@ Namespace GUI.Controls
                 If r.IsNewRow OrElse Not r.Visible Then Continue For
                 sb.AppendLine(String.Join(",", cols.ConvertAll(Function(x) Csv(CellText(r.Cells(x.Index)))).ToArray()))
             Next
-            _lastOutputFile = IO.Path.Combine(IO.Path.GetTempPath(), If(Name = "", "Grid", Name) & "_" & Now.ToString("yyyyMMdd_HHmmssfff") & ".csv")
-            IO.File.WriteAllText(_lastOutputFile, sb.ToString())
-            System.Windows.Forms.MessageBox.Show("The grid was written to " & _lastOutputFile, "Grid output", MessageBoxButtons.OK, MessageBoxIcon.Information)
+            Dim file As String = IO.Path.Combine(IO.Path.GetTempPath(), If(Name = "", "Grid", Name) & "_" & Now.ToString("yyyyMMdd_HHmmssfff") & ".csv")
+            IO.File.WriteAllText(file, sb.ToString())
+            System.Windows.Forms.MessageBox.Show("The grid was written to " & file, "Grid output", MessageBoxButtons.OK, MessageBoxIcon.Information)
         End Sub
 
         Private Function VisibleColumns() As List(Of DataGridViewColumn)

@@ -9,7 +9,7 @@ Namespace TELTANORNetBase
     Public NotInheritable Class StandInServer
 
         ''' <summary>One reply packet. Cmd/CmdOption Nothing = echo the request's.</summary>
-        Public Class Reply
+        Friend Class Reply
             Public Status As String = "03", Info As String = "", RecSize As Integer, Records As String(), Cmd As String, CmdOption As String
             Public Sub New(ByVal status As String, ByVal info As String, Optional ByVal records As IEnumerable(Of String) = Nothing, Optional ByVal recSize As Integer = 0)
                 Me.Status = status : Me.Info = info : Me.RecSize = recSize
@@ -19,7 +19,7 @@ Namespace TELTANORNetBase
 
         Private Shared _poster As Control
 
-        Public Shared ReadOnly Property DataFolder As String
+        Friend Shared ReadOnly Property DataFolder As String
             Get
                 Dim f As String = Environment.GetEnvironmentVariable("TELTANOR_DATA")
                 If String.IsNullOrEmpty(f) Then f = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "standin-data")
@@ -63,7 +63,7 @@ Namespace TELTANORNetBase
         End Function
 
         ''' <summary>Cuts a fixed-width line into fields of the given widths; the last takes the rest.</summary>
-        Public Shared Function Cut(ByVal line As String, ParamArray widths() As Integer) As String()
+        Friend Shared Function Cut(ByVal line As String, ParamArray widths() As Integer) As String()
             Dim r(widths.Length - 1) As String, pos As Integer = 0
             For i As Integer = 0 To widths.Length - 1
                 Dim w As Integer = If(i = widths.Length - 1 AndAlso widths(i) = 0, Math.Max(line.Length - pos, 0), widths(i))
