@@ -62,7 +62,7 @@ Public Class ucPP0704
         End With
         Return mysb.ToString
     End Function
-    Private Sub NumericKeyPressCheck(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub NumericKeyPressCheck(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles qtbFY.KeyPress
         If Asc(e.KeyChar) < Asc("0") Or Asc(e.KeyChar) > Asc("9") Then
             e.Handled = True
         End If

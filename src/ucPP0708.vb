@@ -76,7 +76,7 @@ Public Class ucPP0708
         Return bld.ToString
     End Function
 
-    Private Sub NumericKeyPressCheck(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub NumericKeyPressCheck(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles qtbFY.KeyPress
         If Asc(e.KeyChar) < 48 Or Asc(e.KeyChar) > 57 Then e.Handled = True
         If Asc(e.KeyChar) = 8 Then e.Handled = False
     End Sub

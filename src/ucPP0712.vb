@@ -82,7 +82,7 @@ Public Class ucPP0712
 
   End Function
 
-  Private Sub NumericKeyPressCheck(ByVal sender As Object, ByVal e As KeyPressEventArgs)
+  Private Sub NumericKeyPressCheck(ByVal sender As Object, ByVal e As KeyPressEventArgs) Handles qtbFY.KeyPress
 
     If Asc(e.KeyChar) < 48 Or Asc(e.KeyChar) > 57 Then
       e.Handled = True

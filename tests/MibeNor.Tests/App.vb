@@ -119,6 +119,15 @@ Public NotInheritable Class App
         target.GetType.GetMethod(onMethod, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public, Nothing, {e.GetType}, Nothing).Invoke(target, {e})
     End Sub
 
+    ''' <summary>Types into a control key by key: a text box takes each character that its KeyPress handlers leave, as the keyboard does.</summary>
+    Public Shared Sub Type(ByVal box As Control, ByVal text As String)
+        For Each c As Char In text
+            Dim e As New KeyPressEventArgs(c)
+            Raise(box, "OnKeyPress", e)
+            If Not e.Handled AndAlso TypeOf box Is TextBox Then CType(box, TextBox).AppendText(c)
+        Next
+    End Sub
+
     ''' <summary>A panel of a window's status strip: 0 the message, 1 the mode.</summary>
     Public Shared Function Status(ByVal f As Form, Optional ByVal panel As Integer = 0) As String
         Return [Get](Function() f.Controls.OfType(Of StatusStrip).First(Function(s) s.Name = "TELTANORStatusStrip").Items(panel).Text)

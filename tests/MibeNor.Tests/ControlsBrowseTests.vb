@@ -103,7 +103,7 @@ Public Class ControlsBrowseTests
         Dim f As frmPP0070BC = BC.Open()
         App.Do(Sub()
                    BC.ShowFromTree(f, "00000003")
-                   Assert.Equal({"00000003", "Instructional aides", "012000", "012000???????", "P", "True"}, {f.qtbID.Text, f.qtbDesc.Text, f.qtbFundProgram.Text, f.qac1.ClipText, f.qtbControlType.Text, f.qchkAllowFTEOverages.Checked.ToString})
+                   Assert.Equal({"00000003", "Instructional aides", "012000", "012000???????", "1", "True"}, {f.qtbID.Text, f.qtbDesc.Text, f.qtbFundProgram.Text, f.qac1.ClipText, f.qtbControlType.Text, f.qchkAllowFTEOverages.Checked.ToString})
                    Assert.Equal({"02 0001 0005 01", "02 0006 0010 02"}, f.qgSS.Rows.Cast(Of DataGridViewRow).Where(Function(r) r.Cells(0).Value IsNot Nothing).Select(Function(r) String.Join(" ", {0, 2, 3, 4}.Select(Function(c) r.Cells(c).Value))))
                    Assert.Equal({"02", "02(0001-0005), 02(0006-0010)"}, {f.qgBC.Rows(2).Cells(6).Value, f.qgBC.Rows(2).Cells(7).Value})
                    Assert.Equal({"09/01/2023", "09/01/2023", "09/01/2023", "07/01/2023"}, BC.Cells(f.qgHistory, 3))

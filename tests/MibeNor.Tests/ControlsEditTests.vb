@@ -64,6 +64,7 @@ Public Class ControlsEditTests
         App.Do(Sub()
                    BC.ShowFromTree(f, "00000002")
                    f.tsmChange.PerformClick()
+                   App.Raise(f.qtbControlType, "OnValidating", New ComponentModel.CancelEventArgs)
                    f.qtbDesc.Text = "Special ed changed"
                    f.qgSS.Rows(0).Cells(3).Value = "0006"
                    PickSchedule(f, 1, "02", "0001", "0002")
@@ -79,7 +80,7 @@ Public Class ControlsEditTests
                    f.tsmSaveAndReturn.PerformClick()
                    Assert.True(f.IsDisposed)
                End Sub)
-        Assert.Equal("Special education", Hdr(2).BfchDesc)
+        Assert.Equal({"Special education", "1"}, {Hdr(2).BfchDesc, Hdr(2).BfchCtlType})
         Assert.Equal({"072400000002010100010006", "072400000002020200010002"}, Stored("PERPAY.D_BFTE_CTL_SCHED", "072400000002"))
         Assert.Equal(3, Stored("PERPAY.D_BFTE_CTL_TRANS", "0072400000002").Count)
     End Sub

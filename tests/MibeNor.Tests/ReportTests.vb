@@ -62,15 +62,25 @@ Public Class ReportTests
         App.Do(Sub() a.Close())
         Open("OP04")
         Dim b As frmPP0704 = EntryPoint._PP0704form
-        Assert.Equal("Please enter both dates or no dates", check(b, Sub() b.PP0704.qdpTo.Value = #3/1/2024#, b.SubmitToolStripMenuItem))
+        Dim typedFY = Function(box As TextBox) App.Get(Function()
+                                                          App.Type(box, "24abc")
+                                                          Return box.Text
+                                                      End Function)
+        Assert.Equal("24", typedFY(b.PP0704.qtbFY))
+        Assert.Equal("Please enter both dates or no dates", check(b, Sub()
+                                                                        App.Type(b.PP0704.qdpFrom, "0301202")
+                                                                        b.PP0704.qdpTo.Value = #3/1/2024#
+                                                                    End Sub, b.SubmitToolStripMenuItem))
         Assert.Equal("'From' date must be before 'To' date", check(b, Sub() b.PP0704.qdpFrom.Value = #3/2/2024#, b.SubmitToolStripMenuItem))
         App.Do(Sub() b.Close())
         Open("OP05")
         Dim c As frmPP0708 = EntryPoint._PP0708form
+        Assert.Equal("24", typedFY(c.PP0708.qtbFY))
         Assert.Equal("Please enter both dates or no dates", check(c, Sub() c.PP0708.qdpFrom.Value = #3/1/2024#, c.SubmitToolStripMenuItem))
         App.Do(Sub() c.Close())
         Open("OP06")
         Dim d As frmPP0712 = EntryPoint._PP0712form
+        Assert.Equal("24", typedFY(d.PP0712.qtbFY))
         Assert.Equal("'From' date must be before 'To' date", check(d, Sub()
                                                                           d.PP0712.qdpFrom.Value = #3/2/2024#
                                                                           d.PP0712.qdpTo.Value = #3/1/2024#
@@ -101,8 +111,9 @@ Public Class ReportTests
         Open("OP04")
         Dim f As frmPP0704 = EntryPoint._PP0704form
         App.Do(Sub()
-                   f.PP0704.qdpFrom.Value = #3/1/2024#
-                   f.PP0704.qdpTo.Value = #3/31/2024#
+                   App.Type(f.PP0704.qdpFrom, "3/1/2024")
+                   App.Type(f.PP0704.qdpTo, "03312024")
+                   Assert.Equal({"03/01/2024", "03/31/2024"}, {f.PP0704.qdpFrom.Text, f.PP0704.qdpTo.Text})
                    f.PP0704.qcbDescriptionSelect.SelectedIndex = 1
                    f.PP0704.qtbDescription.Text = "Transfer"
                End Sub)

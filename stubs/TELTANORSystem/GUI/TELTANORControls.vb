@@ -123,7 +123,7 @@ Namespace GUI.Controls
         Inherits DateTimePicker
         Public Shared ReadOnly ZERO_DATE As Date = #12/31/1899#
         Private _editable As Boolean = True, _unEditable As Color, _saved As Color
-        Private _cleared As Boolean, _format As DateTimePickerFormat, _customFormat As String
+        Private _cleared As Boolean, _format As DateTimePickerFormat, _customFormat As String, _typed As String = ""
         Public Property AssociateLabel As Label : Public Property AssociateLabelAutoSize As Boolean : Public Property AssociateLabelHighlightOnFocus As Boolean
         Public Property AssociateLabelPadding As Integer : Public Property AssociateLabelPosition As TELTANORCaptionlabelPosition : Public Property AssociateLabelText As String
         Public Property DateOnError As TELTANORDateOnErrorSpecs : Public Property DateTimeFormat As TELTANORDateTimeFormat : Public Property HasAssociateLabel As Boolean
@@ -152,15 +152,21 @@ Namespace GUI.Controls
         End Property
 
         Public Sub ClearDate()
+            _typed = "" : ShowInstead(" ")
+        End Sub
+
+        ''' <summary>Shows a text in place of the date (Mono repaints no format change by itself); DateOnScreen is then the zero date.</summary>
+        Private Sub ShowInstead(ByVal text As String)
             If Not _cleared Then _format = Format : _customFormat = CustomFormat
             _cleared = True
-            Format = DateTimePickerFormat.Custom : CustomFormat = " "
+            Format = DateTimePickerFormat.Custom : CustomFormat = text : Invalidate()
         End Sub
 
         Private Sub ShowDate()
+            _typed = ""
             If Not _cleared Then Return
             _cleared = False
-            CustomFormat = _customFormat : Format = _format
+            CustomFormat = _customFormat : Format = _format : Invalidate()
         End Sub
 
         Public Property Editable As Boolean
@@ -195,11 +201,33 @@ Namespace GUI.Controls
 
         Protected Overrides Sub OnKeyDown(ByVal e As KeyEventArgs)
             MyBase.OnKeyDown(e)
-            If Not _editable Then
-                e.SuppressKeyPress = True
-            ElseIf _cleared AndAlso Not e.Handled AndAlso e.KeyCode <> Keys.ShiftKey AndAlso e.KeyCode <> Keys.ControlKey Then
-                ShowDate()
+            If Not _editable Then e.SuppressKeyPress = True
+        End Sub
+
+        ''' <summary>Digits are typed as MMddyyyy (a "/" after one digit pads it) and shown as typed; the eighth makes the date.</summary>
+        Protected Overrides Sub OnKeyPress(ByVal e As KeyPressEventArgs)
+            If Not _editable OrElse Not (Char.IsDigit(e.KeyChar) OrElse e.KeyChar = "/"c OrElse e.KeyChar = ChrW(Keys.Back)) Then MyBase.OnKeyPress(e) : Return
+            e.Handled = True
+            If e.KeyChar = ChrW(Keys.Back) Then
+                Dim digits As String = If(_cleared, _typed, MyBase.Value.ToString("MMddyyyy"))
+                _typed = If(digits = "", "", digits.Substring(0, digits.Length - 1))
+            ElseIf e.KeyChar = "/"c Then
+                If Not _cleared Then Return
+                If _typed.Length = 1 OrElse _typed.Length = 3 Then _typed = _typed.Insert(_typed.Length - 1, "0")
+            ElseIf Not _cleared OrElse _typed.Length < 8 Then
+                _typed = If(_cleared, _typed, "") & e.KeyChar
             End If
+            Dim typedDate As Date
+            If Date.TryParseExact(_typed, "MMddyyyy", Globalization.CultureInfo.InvariantCulture, Globalization.DateTimeStyles.None, typedDate) AndAlso typedDate > ZERO_DATE AndAlso typedDate <= MaxDate Then Value = typedDate : Return
+            Dim shown As String = _typed
+            If shown.Length > 4 Then shown = shown.Insert(4, "/")
+            If shown.Length > 2 Then shown = shown.Insert(2, "/")
+            ShowInstead(If(shown = "", " ", "'" & shown & "'"))
+        End Sub
+
+        Protected Overrides Sub OnLeave(ByVal e As EventArgs)
+            If _cleared AndAlso _typed <> "" Then ClearDate()
+            MyBase.OnLeave(e)
         End Sub
     End Class
 
