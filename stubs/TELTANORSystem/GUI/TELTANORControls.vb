@@ -214,8 +214,8 @@ Namespace GUI.Controls
             ElseIf e.KeyChar = "/"c Then
                 If Not _cleared Then Return
                 If _typed.Length = 1 OrElse _typed.Length = 3 Then _typed = _typed.Insert(_typed.Length - 1, "0")
-            ElseIf Not _cleared OrElse _typed.Length < 8 Then
-                _typed = If(_cleared, _typed, "") & e.KeyChar
+            ElseIf _typed.Length < 8 Then
+                _typed &= e.KeyChar
             End If
             Dim typedDate As Date
             If Date.TryParseExact(_typed, "MMddyyyy", Globalization.CultureInfo.InvariantCulture, Globalization.DateTimeStyles.None, typedDate) AndAlso typedDate > ZERO_DATE AndAlso typedDate <= MaxDate Then Value = typedDate : Return
@@ -226,7 +226,7 @@ Namespace GUI.Controls
         End Sub
 
         Protected Overrides Sub OnLeave(ByVal e As EventArgs)
-            If _cleared AndAlso _typed <> "" Then ClearDate()
+            If _typed <> "" Then ClearDate()
             MyBase.OnLeave(e)
         End Sub
     End Class
