@@ -311,7 +311,7 @@ Module EntryPoint
         If CurrentDistRecord.No Is Nothing Then
             ' The message gives the user's district and full year so the missing record can be
             ' identified.
-            MessageBox.Show("No district record found for district " & UserDiNo & ", year " & getFullYear(UserYear), "No District", MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1, "Close Module")
+            MessageBox.Show("No district record found for district " & UserDiNo & ", year " & getFullYear(UserYear), "No District", MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1)
             Application.Exit()
             Exit Sub
         End If
