@@ -129,7 +129,7 @@ Public NotInheritable Class GlobalServerCalls
         ByRef MH As MessageHeaderNET, ByVal strInfo As String,
         ByVal ServerReqStatus As ServerRequestStatus)
 
-        If MH.strCmd <> STR_03 And MH.strOption <> "01" Then Exit Sub
+        If MH.strCmd <> STR_03 Or MH.strOption <> "01" Then Exit Sub
 
         Try
             'Initialize Search Flags
@@ -290,7 +290,7 @@ Public NotInheritable Class GlobalServerCalls
         ByRef MH As MessageHeaderNET, ByVal strInfo As String,
         ByVal ServerReqStatus As ServerRequestStatus)
 
-        If MH.strCmd <> STR_04 And MH.strOption <> "01" Then Exit Sub
+        If MH.strCmd <> STR_04 Or MH.strOption <> "01" Then Exit Sub
 
         Try
             'Initialize Search Flags
@@ -438,7 +438,7 @@ Public NotInheritable Class GlobalServerCalls
         ByRef MH As MessageHeaderNET, ByVal strInfo As String,
         ByVal ServerReqStatus As ServerRequestStatus)
 
-        If MH.strCmd <> "06" And MH.strOption <> "01" Then Exit Sub
+        If MH.strCmd <> "06" Or MH.strOption <> "01" Then Exit Sub
 
         Try
             'Initialize Search Flags
@@ -579,7 +579,7 @@ Public NotInheritable Class GlobalServerCalls
         ByRef MH As MessageHeaderNET, ByVal strInfo As String,
         ByVal ServerReqStatus As ServerRequestStatus)
 
-        If MH.strCmd <> STR_03 And MH.strOption <> "02" Then Exit Sub
+        If MH.strCmd <> STR_03 Or MH.strOption <> "02" Then Exit Sub
 
         Try
             'Initialize Search Flags
@@ -803,7 +803,7 @@ Public NotInheritable Class GlobalServerCalls
         ByRef MH As MessageHeaderNET, ByVal strInfo As String,
         ByVal ServerReqStatus As ServerRequestStatus)
 
-        If MH.strCmd <> "07" And MH.strOption <> "02" Then Exit Sub
+        If MH.strCmd <> "07" Or MH.strOption <> "02" Then Exit Sub
 
         Try
             'Initialize Search Flags
@@ -1008,7 +1008,7 @@ Public NotInheritable Class GlobalServerCalls
         ByRef MH As MessageHeaderNET, ByVal strInfo As String,
         ByVal ServerReqStatus As ServerRequestStatus)
 
-        If MH.strCmd <> STR_04 And MH.strOption <> "02" Then Exit Sub
+        If MH.strCmd <> STR_04 Or MH.strOption <> "02" Then Exit Sub
 
         Try
             'Initialize Search Flags
@@ -1334,7 +1334,7 @@ Public NotInheritable Class GlobalServerCalls
         ByRef MH As MessageHeaderNET, ByVal strInfo As String,
         ByVal ServerReqStatus As ServerRequestStatus)
 
-        If MH.strCmd <> STR_03 And MH.strOption <> STR_05 Then Exit Sub
+        If MH.strCmd <> STR_03 Or MH.strOption <> STR_05 Then Exit Sub
 
         Try
             'Initialize Search Flags
@@ -1498,7 +1498,7 @@ Public NotInheritable Class GlobalServerCalls
         ByRef MH As MessageHeaderNET, ByVal strInfo As String,
         ByVal ServerReqStatus As ServerRequestStatus)
 
-        If MH.strCmd <> STR_04 And MH.strOption <> STR_05 Then Exit Sub
+        If MH.strCmd <> STR_04 Or MH.strOption <> STR_05 Then Exit Sub
 
         Try
             'Initialize Search Flags
@@ -1692,7 +1692,7 @@ Public NotInheritable Class GlobalServerCalls
         Dim Ver As String = "HRE" & "." & "HRBFTE" & "." & "GENERAL" & "." & "03" & "." & "04"
         If Trim(MH.strTask_App) & "." & Trim(MH.strTask_Module) & "." & Trim(MH.strTask_Task) & "." & MH.strCmd & "." & MH.strOption <> Ver Then Exit Sub
 
-        If MH.strCmd <> STR_03 And MH.strOption <> STR_04 Then Exit Sub
+        If MH.strCmd <> STR_03 Or MH.strOption <> STR_04 Then Exit Sub
 
         Try
 
@@ -1857,7 +1857,7 @@ Public NotInheritable Class GlobalServerCalls
         Dim Ver As String = "HRE" & "." & "HRBFTE" & "." & "GENERAL" & "." & "04" & "." & "04"
         If Trim(MH.strTask_App) & "." & Trim(MH.strTask_Module) & "." & Trim(MH.strTask_Task) & "." & MH.strCmd & "." & MH.strOption <> Ver Then Exit Sub
 
-        If MH.strCmd <> STR_04 And MH.strOption <> STR_04 Then Exit Sub
+        If MH.strCmd <> STR_04 Or MH.strOption <> STR_04 Then Exit Sub
 
         Try
 
@@ -2054,7 +2054,7 @@ Public NotInheritable Class GlobalServerCalls
         ByRef MH As MessageHeaderNET, ByVal strInfo As String,
         ByVal ServerReqStatus As ServerRequestStatus)
 
-        If MH.strCmd <> STR_03 And MH.strOption <> STR_03 Then Exit Sub
+        If MH.strCmd <> STR_03 Or MH.strOption <> STR_03 Then Exit Sub
 
         Try
             'Initialize Search Flags
@@ -2235,7 +2235,7 @@ Public NotInheritable Class GlobalServerCalls
         ByRef MH As MessageHeaderNET, ByVal strInfo As String,
         ByVal ServerReqStatus As ServerRequestStatus)
 
-        If MH.strCmd <> STR_03 And MH.strOption <> "00" Then Exit Sub
+        If MH.strCmd <> STR_03 Or MH.strOption <> "00" Then Exit Sub
 
         Try
             'Initialize Search Flags
@@ -2453,13 +2453,13 @@ Public NotInheritable Class GlobalServerCalls
 
     ''' <summary>
     ''' Returns modGlobal._SalSchedule straight from the cache, without contacting the server, when
-    ''' district, year and mode all match the last request.
+    ''' a schedule is cached and district, year and mode all match the last request.
     ''' </summary>
     Friend Shared Function GetAllSalarySchedules(ByRef SearchSocket As TELTANORSocketProxy, District As String, Year As String, Mode As modGlobal.PlacementMode) As modGlobal.SalarySchedule()
         Try
             ' The Try covers only the comparison; an exception there falls through to a fresh
             ' request.
-            If modGlobal._SalScheduleDist = District And modGlobal._SalScheduleYear = Year And modGlobal._SalScheduleMode = Mode Then
+            If modGlobal._SalSchedule IsNot Nothing AndAlso modGlobal._SalScheduleDist = District And modGlobal._SalScheduleYear = Year And modGlobal._SalScheduleMode = Mode Then
                 Return modGlobal._SalSchedule
             End If
         Catch ex As Exception
@@ -2492,9 +2492,9 @@ Public NotInheritable Class GlobalServerCalls
         Catch ex As Exception
         End Try
 
-        ' The cache key is recorded before the reply arrives. A failed request is therefore cached
-        ' as Nothing for this key, and a repeat call with the same key returns Nothing without
-        ' asking the server again.
+        ' The cache key is recorded before the reply arrives. A failed request leaves the cache
+        ' Nothing for this key, which the check above does not reuse, so a repeat call with the
+        ' same key asks the server again.
         modGlobal._SalScheduleDist = District
         modGlobal._SalScheduleYear = Year
         modGlobal._SalScheduleMode = Mode
@@ -2768,6 +2768,15 @@ Public NotInheritable Class GlobalServerCalls
             RemoveHandler _SCB.NotifyReceiveComplete, AddressOf ProcessGetBFTECtlTransRecords
             RemoveHandler _SCB.NotifyReceiveComplete, AddressOf ProcessUpdateBFTECtlTransRecords
             RemoveHandler _SCB.NotifyReceiveComplete, AddressOf ProcessUpdateBFTECtlSchedRecords
+            RemoveHandler _SCB.NotifyReceiveComplete, AddressOf ProcessGetBFTEControlHeader
+            RemoveHandler _SCB.NotifyReceiveComplete, AddressOf ProcessValidateBFTEControlHeader
+            RemoveHandler _SCB.NotifyReceiveComplete, AddressOf ProcessUpdateBfteControlHeader
+            RemoveHandler _SCB.NotifyReceiveComplete, AddressOf ProcessGetBFTECtlSched
+            RemoveHandler _SCB.NotifyReceiveComplete, AddressOf ProcessGetBFTECtlMonthRecords
+            RemoveHandler _SCB.NotifyReceiveComplete, AddressOf ProcessGetBFTECtlSSRange
+            RemoveHandler _SCB.NotifyReceiveComplete, AddressOf ProcessAllSalaryScheduleRecords
+            RemoveHandler _SCB.NotifyReceiveComplete, AddressOf ProcessCallForRangeDefs
+            RemoveHandler _SCB.NotifyReceiveComplete, AddressOf ProcessCallForDistrictRecord
         Catch ex As Exception
         End Try
 
@@ -2903,7 +2912,7 @@ Public NotInheritable Class GlobalServerCalls
     ''' FromString. Pair n begins at 1 + (n − 1) × 14, so pair 3 begins at 29.
     ''' </summary>
     Public Class AcctClassFieldMnemonic
-        Public Const LENGTH As Integer = _C_FIELDNAME_LEN + _C_FIELDMNEMONIC_LEN
+        Public Const LENGTH As Integer = (_C_FIELDNAME_LEN + _C_FIELDMNEMONIC_LEN) * 16
 
         Private Const _C_FIELDNAME_LEN As Integer = 12
         Private Const _C_FIELDMNEMONIC_LEN As Integer = 2
