@@ -82,6 +82,9 @@ Public Class frmJobScript
                     OrElse e.LinkText.ToLower.StartsWith("file:///") Then
 
                     s = e.LinkText
+                ElseIf e.LinkText.IndexOf(":"c) > 0 AndAlso e.LinkText.IndexOf("."c, 0, e.LinkText.IndexOf(":"c)) < 0 Then
+                    ' Any other scheme, such as mailto:, is opened as it stands.
+                    s = e.LinkText
                 Else
                     s = "http://"
                     If Not e.LinkText.ToLower.StartsWith("www.") AndAlso Not e.LinkText.ToLower.StartsWith("www2.") Then
