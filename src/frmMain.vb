@@ -90,7 +90,7 @@ Public Class frmMain
 
 
     ''' <summary>
-    ''' End terminates the whole process here, so closing any main window closes every district
+    ''' End in FormClosed terminates the whole process, so closing any main window closes every district
     ''' window. Settings are saved first unless TerminateApplication set the forced flag.
     ''' </summary>
     Private Sub frmMain_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
@@ -98,7 +98,6 @@ Public Class frmMain
         If Not _IsForcedTermination Then
             SaveSettings()
         End If
-        End
     End Sub
 
     ''' <summary>
@@ -653,6 +652,7 @@ Public Class frmMain
             ' load.
             saveFile = New System.IO.FileStream(ApplicationSettingsManager.SerializationFolder & "ApplicationSettingsManagerU.asm", FileMode.Create)
         Catch ex As Exception
+            UpdateApplicationSettingsManager()
             Exit Sub
         End Try
         bytesStream = Nothing
@@ -681,6 +681,7 @@ Public Class frmMain
             Exit Sub
         End Try
 
+        bytesStream = Nothing
         Try
             bytesStream = Encoding.Default.GetBytes(seraializedData)
         Catch ex As Exception
@@ -703,6 +704,7 @@ Public Class frmMain
         Catch ex As Exception
             Exit Sub
         End Try
+        bytesStream = Nothing
         Try
             bytesStream = Encoding.Default.GetBytes(seraializedData)
         Catch ex As Exception
@@ -1128,12 +1130,18 @@ Public Class frmMain
             End If
             _myAppSettingsMgr.LastSettings.Save()
             SaveAppSettingsManager()
-            dataTemp = _SaveBytesG.Length.ToString
-            QSSXDSProxy.AddSettingsUpdate("GENERAL", "ALLSETTINGSLENGTH_G", dataTemp, "No of bytes in the serialized file", False)
-            dataTemp = _SaveBytesD.Length.ToString
-            QSSXDSProxy.AddSettingsUpdate("GENERAL", "ALLSETTINGSLENGTH_D", dataTemp, "No of bytes in the serialized file", False)
-            dataTemp = _SaveBytesU.Length.ToString
-            QSSXDSProxy.AddSettingsUpdate("GENERAL", "ALLSETTINGSLENGTH_U", dataTemp, "No of bytes in the serialized file", False)
+            If _SaveBytesG IsNot Nothing Then
+                dataTemp = _SaveBytesG.Length.ToString
+                QSSXDSProxy.AddSettingsUpdate("GENERAL", "ALLSETTINGSLENGTH_G", dataTemp, "No of bytes in the serialized file", False)
+            End If
+            If _SaveBytesD IsNot Nothing Then
+                dataTemp = _SaveBytesD.Length.ToString
+                QSSXDSProxy.AddSettingsUpdate("GENERAL", "ALLSETTINGSLENGTH_D", dataTemp, "No of bytes in the serialized file", False)
+            End If
+            If _SaveBytesU IsNot Nothing Then
+                dataTemp = _SaveBytesU.Length.ToString
+                QSSXDSProxy.AddSettingsUpdate("GENERAL", "ALLSETTINGSLENGTH_U", dataTemp, "No of bytes in the serialized file", False)
+            End If
 
         End If
 
