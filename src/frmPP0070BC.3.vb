@@ -270,6 +270,8 @@ Partial Public Class frmPP0070BC
                                     validate.AppendLine("row " & (row.Index + 1).ToString & ":" & errormsg)
                                 End If
                             Catch ex As Exception
+                                Call DisplayMsg("the range in row " & (row.Index + 1).ToString & " could not be validated: " & ex.Message)
+                                Return False
 
                             End Try
                         End If
