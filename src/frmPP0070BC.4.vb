@@ -382,7 +382,7 @@ Partial Public Class frmPP0070BC
                 If _tempListOfControlScheduleRanges.Count = 0 Then
                     schedPhaseComplete = True
                 Else
-                    DisplayMsg("Control transactions saved; saving schedules and ranges  ...")
+                    If subSuccess Then DisplayMsg("Control transactions saved; saving schedules and ranges  ...")
 
                     Dim pControlSched As GlobalServerCalls.UpdateBFTECtlSchedParms = _
                         New GlobalServerCalls.UpdateBFTECtlSchedParms()
@@ -420,7 +420,7 @@ Partial Public Class frmPP0070BC
 
                     schedPhaseComplete = GlobalServerCalls.UpdateBFTECtlSched(EntryPoint._MySocketProxy, pControlSched)
                     If schedPhaseComplete Then
-                        DisplayMsg("Schedules and ranges saved")
+                        If subSuccess Then DisplayMsg("Schedules and ranges saved")
                     Else
                         DisplayMsg(GlobalServerCalls._UpdateBFTECtlSchedResultErrorMsg)
 
@@ -429,6 +429,7 @@ Partial Public Class frmPP0070BC
             End If
 
         Catch ex As Exception
+            DisplayMsg(ex.Message)
         End Try
 
         ' Flags default to False, so any phase that is not reached counts as a failure. A
