@@ -140,6 +140,8 @@ Partial Public Class frmPP0070BC
             End If
         Next
 
+        If indd < 0 Then Exit Sub
+
         ' The pinned top row always shows the last day's values, never deltas, whatever optActuals
         ' says.
         i = 0

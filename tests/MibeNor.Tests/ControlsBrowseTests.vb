@@ -146,6 +146,9 @@ Public Class ControlsBrowseTests
                    Assert.Equal({"02/01/2024", "10/01/2023"}, BC.Cells(f.qgFTESummary, 0))
                    f.optDeltas.Checked = True
                    Assert.Equal({"26.0000;26.0000;24.0000;;;0.5000;02/15/2024", "-1.0000;;;;;;02/01/2024", "2.0000;2.0000;1.0000;;;;10/01/2023", ";;;;;;09/01/2023"}, rows())
+                   f.qdpFTEDateFrom.Value = #2/15/2024# : f.qdpFTEDateTo.Value = #2/1/2024#
+                   f.optActuals.Checked = True
+                   Assert.Empty(rows())
                    f.Close()
                End Sub)
     End Sub
