@@ -106,9 +106,10 @@ Partial Public Class frmPP0070BC
             calldata.DiNo = TELTANORSystem.TELTANORNetBase.TELTANORClass.UserDiNo
             calldata.FY = FY
 
-            ' Any failure is swallowed and _SystemParms keeps its earlier value.
+            ' Any failure is swallowed and _SystemParms is left empty.
             _SystemParms = GlobalServerCalls.GetBFTESystemParms(EntryPoint._MySocketProxy, calldata)
         Catch ex As Exception
+            _SystemParms = Nothing
         End Try
         ' Reapplies the current mode after the server call.
         SetFormMode(_mode)
@@ -582,7 +583,7 @@ Partial Public Class frmPP0070BC
 
             If Not IsNumeric(SS) Then
                 'the combobox currently has a Desc Only
-                _RangeTable.Clear()
+                _RangeTable = Nothing
                 drow.Cells(2).Value = "" 'effective from
                 drow.Cells(3).Value = "" 'effective to
 
