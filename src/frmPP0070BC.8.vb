@@ -70,14 +70,14 @@ Partial Public Class frmPP0070BC
                 Else
                     ssr.SeqNo = gr.Cells(4).Value.ToString
                     ' Any exception on a row, such as a sequence number outside 0-99 or a missing
-                    ' range cell, skips that row entirely, because the add to the list comes last.
+                    ' range cell, stops the whole read with an error naming that row.
                     inactivescheds(CInt(ssr.SeqNo)) = True
                 End If
 
                 lstSSR.Add(ssr)
 
             Catch ex As Exception
-
+                Throw New InvalidOperationException("Schedule range row " & (gr.Index + 1).ToString & " could not be read: " & ex.Message, ex)
             End Try
 
         Next
