@@ -325,7 +325,6 @@ Partial Public Class frmPP0700
 
                             Case "02", "03"
                                 _IsProcessing = False
-                                End
                             Case Else
                         End Select
                 End Select
@@ -361,7 +360,7 @@ Partial Public Class frmPP0700
         flagB = 0
         ' "MPE" data arrives in 72-character lines; anything else comes in 128-character lines.
         If (CType(sender, TELTANORSystem.TELTANORNetBase.TELTANORSocketProxy).ServerDataType = "MPE") Then
-            Dim mpeLineCount As Double = strInfo.Length() / 72
+            Dim mpeLineCount As Double = Math.Ceiling(strInfo.Length() / 72)
             'updated to keep script lines for view job script
             ReDim Preserve holdJobScript(CInt(mpeLineCount) + intJobScriptEntries)
             For i As Double = 1 To mpeLineCount
@@ -389,11 +388,11 @@ Partial Public Class frmPP0700
         End If
 
         Dim aryPacts() As String
-        ' Each "!"-separated segment is added to the viewer only, on its own line; these are not
+        ' Each segment after a "!" is added to the viewer only, on its own line; these are not
         ' stored in holdJobScript.
         aryPacts = strInfo.Split("!"c)
 
-        For Each pact As String In aryPacts
+        For Each pact As String In aryPacts.Skip(1)
             frmJobScript.RichTextBox1.Text += System.Environment.NewLine & "!" & pact.Trim
         Next
 
@@ -410,7 +409,7 @@ Partial Public Class frmPP0700
     Private Function getJobScriptLine(s1 As String) As String
         Dim s3 As String = ""
 
-        If s1 = "PACT" Then
+        If s1.Trim = "PACT" Then
             s3 = " !" & s1.Trim
         Else
             s3 = " " & s1.Trim & Environment.NewLine
@@ -450,8 +449,8 @@ Partial Public Class frmPP0700
             Data0(0) = Trim(.qtbReportTitle.Text)
             Data0(1) = Trim(.qtbFY.Text)
             Data0(2) = .qdpEffDate.DateOnScreen.ToShortDateString()
-            ' Substring(0, 1) requires a non-empty sort option text.
-            Data0(3) = .qcbSortOption.Text.Substring(0, 1)
+            ' Takes the first letter of the sort option, or an empty string when none is chosen.
+            Data0(3) = Strings.Left(.qcbSortOption.Text, 1)
             Dim Data1(9) As String
             ' Copies exactly ten values, so GetValues must return at least ten.
             Array.Copy(.UcAccountClassMasks1.GetValues(True), 0, Data0, 4, 10)
