@@ -376,10 +376,7 @@ Public Class frmPP0704
                             Case Is = "00"  'Report Submitted
                             Case Is = "01"  'Report Received
                             Case Is = "02", "03"  'No rows returned / Multiple rows returned
-                                ' End stops the whole application at once, not just this handler,
-                                ' so a status of 02 or 03 on command 01 closes every open form.
                                 _IsProcessing = False
-                                End
                         End Select
                 End Select
             Case Is = "03"
@@ -417,9 +414,12 @@ Public Class frmPP0704
         Dim jobscriptLen As Double
         ' The sender must be the socket proxy, otherwise this cast throws.
         If CType(sender, TELTANORSocketProxy).ServerDataType = "MPE" Then
-            ' This is floating division, and the loop below runs only while i stays within it, so
-            ' only whole 72-character lines are read. For example, 144 characters give two lines.
-            jobscriptLen = strInfo.Length() / 72
+            ' This is a ceiling division, so a trailing partial line is also read. For example,
+            ' 144 characters give two lines and 150 characters give three.
+            jobscriptLen = strInfo.Length() \ 72
+            If strInfo.Length Mod 72 <> 0 Then
+                jobscriptLen = jobscriptLen + 1
+            End If
             ' ReDim Preserve keeps the lines from earlier replies to the same request, and
             ' intJobScriptEntries offsets the new ones after them. The array is Shared, so every
             ' instance of the form writes to the same script.
@@ -452,11 +452,11 @@ Public Class frmPP0704
 
         Dim arrInfo As String()
 
-        ' The reply is also split on "!" and appended piece by piece, so the text box shows both
-        ' the fixed-width lines and these pieces.
+        ' The reply is also split on "!" and each piece after a "!" is appended, so the text box
+        ' shows both the fixed-width lines and these pieces.
         arrInfo = strInfo.Split("!")
 
-        For Each s2 In arrInfo
+        For Each s2 In arrInfo.Skip(1)
 
             frmJobScript.RichTextBox1.Text = frmJobScript.RichTextBox1.Text & Environment.NewLine & "!" & s2.Trim
 
@@ -468,9 +468,9 @@ Public Class frmPP0704
     Private Function getJobScriptLine(ByVal s1 As String) As String
         Dim s As String = ""
 
-        ' Only a chunk that is exactly "PACT" gets a "!" prefix and no line break. Every other
+        ' Only a chunk that trims to "PACT" gets a "!" prefix and no line break. Every other
         ' chunk is trimmed and ends with a newline, and each result begins with a space.
-        If s1 = "PACT" Then
+        If s1.Trim = "PACT" Then
             s = s & " " & "!" & s1.Trim
         Else
             s = s & " " & s1.Trim & Environment.NewLine
@@ -512,9 +512,9 @@ Public Class frmPP0704
             s(1) = Trim(.qtbFY.Text)
             s(2) = getCCYYMMDDStringFromDate(.qdpFrom.DateOnScreen)
             s(3) = getCCYYMMDDStringFromDate(.qdpTo.DateOnScreen)
-            ' Only the first character of the combo text is stored. An empty combo text makes
-            ' Substring throw.
-            s(4) = .qcbSortOption.Text.Substring(0, 1)
+            ' Only the first character of the combo text is stored, or "" when no sort option is
+            ' chosen. An empty description select text makes Substring throw.
+            s(4) = Strings.Left(.qcbSortOption.Text, 1)
             s(5) = .qcbDescriptionSelect.Text.Substring(0, 1)
             s(6) = Trim(.qtbDescription.Text)
 
