@@ -330,10 +330,7 @@ Public Class frmPP0708
                             Case "00"
                             Case "01"
                             Case "02", "03"
-                                ' End stops the whole application at once, without running form
-                                ' closing events.
                                 _IsProcessing = False
-                                End
 
                             Case Else
                         End Select
@@ -377,7 +374,7 @@ Public Class frmPP0708
 
             ' MPE replies are cut into 72-character lines, so a 144-character reply gives two
             ' lines.
-            jobScriptEntries1 = Len(strInfo) / 72
+            jobScriptEntries1 = (Len(strInfo) + 71) \ 72
 
             ' ReDim Preserve keeps lines from earlier replies, and each new line goes after the
             ' intJobScriptEntries already stored.
@@ -419,7 +416,7 @@ Public Class frmPP0708
         ' These "!" pieces go only to the text box; holdJobScript, which View Job Script shows,
         ' never receives them.
         jobScriptNotes = strInfo.Split("!"c)
-        For Each itm In jobScriptNotes
+        For Each itm In jobScriptNotes.Skip(1)
             frmJobScript.RichTextBox1.Text += Environment.NewLine & "!" & itm.Trim()
         Next
 
@@ -430,9 +427,9 @@ Public Class frmPP0708
     Private Function getJobScriptLine(ByVal s1 As String) As String
         Dim tmpJobScriptLine As String = ""
 
-        ' The comparison uses the untrimmed slice, so it only matches a slice that is exactly
-        ' "PACT"; that line gets a "!" prefix and no line break.
-        If s1 = "PACT" Then
+        ' The comparison uses the trimmed slice, so a padded "PACT" slice matches; that line
+        ' gets a "!" prefix and no line break.
+        If s1.Trim() = "PACT" Then
             tmpJobScriptLine += " !" + s1.Trim()
         Else
             tmpJobScriptLine += " " + s1.Trim() + Environment.NewLine
@@ -473,8 +470,8 @@ Public Class frmPP0708
             dataPP0708(1) = Trim(.qtbFY.Text)
             dataPP0708(2) = getCCYYMMDDStringFromDate(.qdpFrom.DateOnScreen)
             dataPP0708(3) = getCCYYMMDDStringFromDate(.qdpTo.DateOnScreen)
-            ' An empty sort option text makes Substring throw.
-            dataPP0708(4) = .qcbSortOption.Text.Substring(0, 1)
+            ' An empty sort option text stores "".
+            dataPP0708(4) = Strings.Left(.qcbSortOption.Text, 1)
             dataPP0708(5) = "" : dataPP0708(6) = ""
 
             ' GetValues must return at least 10 values, or Array.Copy throws.
