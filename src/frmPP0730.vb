@@ -315,11 +315,8 @@ Public Class frmPP0730
                         Select Case MH.strStatus
                             Case "00", "01"
 
-                            ' End stops the whole application at once. No FormClosing handlers or
-                            ' Finally blocks run after it.
                             Case "02", "03"
                                 _IsProcessing = False
-                                End
                         End Select
                 End Select
 
@@ -366,7 +363,10 @@ Public Class frmPP0730
         ' characters give 5 records.
         If CType(sender, TELTANORSystem.TELTANORNetBase.TELTANORSocketProxy).ServerDataType = "MPE" Then
 
-            TotalLines = strInfo.Length / 72 'Rev#25 Added TotalLines to get a count of Job Script lines
+            TotalLines = strInfo.Length \ 72 'Rev#25 Added TotalLines to get a count of Job Script lines
+            If strInfo.Length Mod 72 <> 0 Then
+                TotalLines = TotalLines + 1
+            End If
             ' Grows the array past the entries from earlier chunks, so they survive and this chunk
             ' appends after them.
             ReDim Preserve holdJobScript(CInt(TotalLines) + intJobScriptEntries) 'Rev#25 Added ReDim Preserve
@@ -400,11 +400,11 @@ Public Class frmPP0730
 
         Dim Lines() As String
 
-        ' Appends the whole reply a second time, split at each "!" and placed on new lines, after
+        ' Appends each piece of the reply after a "!" a second time, placed on new lines, after
         ' the record text added above.
         Lines = strInfo.Split("!"c)
 
-        For Each lineitem As String In Lines
+        For Each lineitem As String In Lines.Skip(1)
             frmJobScript.RichTextBox1.Text &= Environment.NewLine & "!" & lineitem.Trim
         Next
 
@@ -420,7 +420,7 @@ Public Class frmPP0730
     Private Function getJobScriptLine(ByVal s1 As String) As String ''Rev#25 Decosting. Renamed from getline to getJobScriptLine.
         Dim holdStr As String = ""
 
-        If s1 = "PACT" Then
+        If s1.Trim = "PACT" Then
             holdStr &= " " & "!" & s1.Trim
 
         Else
