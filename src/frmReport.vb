@@ -272,9 +272,9 @@ Public Class frmReport
                 Catch ex As Exception
 
                 End Try
-                ' Only To < From fails, and equal values pass. With From "5" and To blank, To
-                ' stays 0, so the check fails.
-                If toInt < fromInt Then
+                ' Only To < From fails, and equal values pass. With From "5" and To blank, the
+                ' range is open-ended and the check is skipped.
+                If Trim(.qtxtRefTo.Text) <> "" AndAlso toInt < fromInt Then
                     DisplayMsg("'From' PO must be before 'To' PO")
                     Try
                         .qtxtRefFrom.Focus()
@@ -303,7 +303,7 @@ Public Class frmReport
 
                 End Try
 
-                If toInt < fromInt Then
+                If Trim(.qtxtPayTo.Text) <> "" AndAlso toInt < fromInt Then
                     DisplayMsg("'From' Payable must be before 'To' Payable")
                     Try
                         .qtxtPayFrom.Focus()
@@ -376,10 +376,9 @@ Public Class frmReport
                             Case "00" 'not started or not spooled
                             Case "01" 'running
                             Case "02", "03" 'job completed, job error on launch or run
-                                ' The End that follows terminates the whole application, not only
-                                ' this form.
+                                ' Clearing the flag ends only the processing wait in Submit, not
+                                ' the application.
                                 _IsProcessing = False
-                                End
                         End Select
                 End Select
 
@@ -420,7 +419,7 @@ Public Class frmReport
             Dim s As Double
             Dim i As Double, jobScriptLine As String
 
-            s = strInfo.Length / 72
+            s = Math.Ceiling(strInfo.Length / 72)
 
             ' Preserve keeps the lines from earlier replies to this same submit.
             ' intJobScriptEntries is the offset where this reply's lines begin.
@@ -461,10 +460,10 @@ Public Class frmReport
             intJobScriptEntries += CInt(s)
         End If
 
-        ' The same reply is also appended split on "!", so each entry starts a new line prefixed
-        ' with "!".
+        ' The same reply is also appended split on "!", so each entry after a "!" starts a new
+        ' line prefixed with "!".
         Dim sArr() As String = strInfo.Split("!")
-        For Each jobEntry As String In sArr
+        For Each jobEntry As String In sArr.Skip(1)
             frmJobScript.RichTextBox1.Text += Environment.NewLine & "!" & jobEntry.Trim
         Next
 
@@ -474,9 +473,9 @@ Public Class frmReport
     Private Function getJobScriptLine(ByVal s1 As String) As String
         Dim returnVal As String = ""
 
-        ' Only an untrimmed "PACT" gets " !" with no newline, so the next line continues on the
-        ' same row.
-        If s1 = "PACT" Then
+        ' Only a chunk that trims to "PACT" gets " !" with no newline, so the next line continues
+        ' on the same row.
+        If s1.Trim = "PACT" Then
             returnVal += " !" & s1.Trim
         Else
             returnVal += " " & s1.Trim() & Environment.NewLine

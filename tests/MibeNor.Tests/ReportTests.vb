@@ -100,6 +100,7 @@ Public Class ReportTests
                                                                                 r.PCL100.qtxtRefTo.Text = ""
                                                                                 r.PCL100.qtxtRefFrom.Text = ""
                                                                                 r.PCL100.qtxtPayFrom.Text = "9"
+                                                                                r.PCL100.qtxtPayTo.Text = "5"
                                                                             End Sub, r.SubmitToolStripMenuItem))
         Assert.Equal("You must select the Sort Option.", check(r, Sub() r.PCL100.qtxtPayFrom.Text = "", r.SubmitToolStripMenuItem))
         App.Do(Sub() r.Close())
@@ -209,17 +210,16 @@ Public Class ReportTests
         App.Do(Sub()
                    r.PCL100.qtxtReportName.Text = "Payables"
                    r.PCL100.qtxtRefFrom.Text = "100"
-                   r.PCL100.qtxtRefTo.Text = "200"
-                   r.PCL100.qtxtPayTo.Text = "9"
+                   r.PCL100.qtxtPayFrom.Text = "9"
                    r.PCL100.qcboSortBy.SelectedIndex = 1
                End Sub)
         Assert.Equal({"Launch Job: Job launched: 0000004701"}, Click(r.SubmitToolStripMenuItem))
         Assert.Equal("Last Job 0000004701", App.Status(r))
-        Assert.Contains(" TITLE=Payables" & vbLf & " REFFROM=00000100" & vbLf & " REFTO=00000200" & vbLf & " PAYTO=00000009" & vbLf & " SORT=2", Script().Replace(vbCrLf, vbLf))
+        Assert.Contains(" TITLE=Payables" & vbLf & " REFFROM=00000100" & vbLf & " PAYFROM=00000009" & vbLf & " SORT=2", Script().Replace(vbCrLf, vbLf))
         Click(r.SavePresetsToolStripMenuItem)
         Click(r.ClearScreenToolStripMenuItem)
         Click(r.RetrievePresetsToolStripMenuItem)
-        Assert.Equal({"Payables", "100", "200", "", "9", "2 - Payable Number"}, App.Get(Function() {r.PCL100.qtxtReportName.Text, r.PCL100.qtxtRefFrom.Text, r.PCL100.qtxtRefTo.Text, r.PCL100.qtxtPayFrom.Text, r.PCL100.qtxtPayTo.Text, r.PCL100.qcboSortBy.Text}))
+        Assert.Equal({"Payables", "100", "", "9", "", "2 - Payable Number"}, App.Get(Function() {r.PCL100.qtxtReportName.Text, r.PCL100.qtxtRefFrom.Text, r.PCL100.qtxtRefTo.Text, r.PCL100.qtxtPayFrom.Text, r.PCL100.qtxtPayTo.Text, r.PCL100.qcboSortBy.Text}))
         App.Do(Sub() r.Close())
     End Sub
 
