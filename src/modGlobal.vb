@@ -817,9 +817,9 @@ Module modGlobal
                 theNewValue = Format(theNumber, theFormatString)
             Else
                 Integer.TryParse(theValue, theNumber2)
-                ' With no decimals, the value is zero-padded to maxLength. For example, "42" with
-                ' maxLength 5 gives "00042".
-                theFormatString = New String("0"c, maxLength)
+                ' With no decimals, the value is zero-padded to maxLength, one less for a minus
+                ' sign. For example, "42" with maxLength 5 gives "00042".
+                theFormatString = New String("0"c, If(theNumber2 < 0, Math.Max(maxLength - 1, 1), maxLength))
                 theNewValue = Format(theNumber2, theFormatString)
             End If
 
@@ -1041,7 +1041,7 @@ Module modGlobal
             L = 1
             ' The record count is Length / RecordLen rounded by CInt, so each buffer should be an
             ' exact multiple of RecordLen. Mid is 1-based, and L restarts at 1 for each buffer.
-            For X = 0 To CInt(RecordBuffers(j).Length / RecordLen) - 1
+            For X = 0 To CInt(Len(RecordBuffers(j)) / RecordLen) - 1
                 ' skip blank lines in buffer
                 If RecordBuffers(j) Is Nothing OrElse RecordBuffers(j).Trim = "" Then
                 Else
@@ -1555,7 +1555,7 @@ Module modGlobal
 
         If IsDate(sDate) Then
             Return CDate(sDate)
-        ElseIf sDate.Length = 6 Then
+        ElseIf sDate IsNot Nothing AndAlso sDate.Length = 6 Then
             ' If its date is in MMDDYY format
             Dim dateString As String = Format(Val(sDate), "0#/0#/0#")
             If IsDate(dateString) Then
@@ -1807,19 +1807,20 @@ Module modGlobal
 
     Friend Function GetLongestItem(ByVal qdd As TELTANORComboBox) As Integer
 
-        Dim gr As Graphics = qdd.CreateGraphics
         Dim LongestString As String
         Dim s As SizeF
         Dim w As Single
-        With qdd
-            For i As Integer = 0 To .Items.Count - 1
-                LongestString = .Items(i).ToString
-                ' Widths are measured in pixels in the combo's own font, using each item's
-                ' ToString.
-                s = gr.MeasureString(New String(LongestString.ToCharArray), qdd.Font)
-                If s.Width > w Then w = s.Width
-            Next i
-        End With
+        Using gr As Graphics = qdd.CreateGraphics
+            With qdd
+                For i As Integer = 0 To .Items.Count - 1
+                    LongestString = .Items(i).ToString
+                    ' Widths are measured in pixels in the combo's own font, using each item's
+                    ' ToString.
+                    s = gr.MeasureString(New String(LongestString.ToCharArray), qdd.Font)
+                    If s.Width > w Then w = s.Width
+                Next i
+            End With
+        End Using
 
         Return CInt(w)
 
@@ -1827,17 +1828,18 @@ Module modGlobal
 
     Friend Function GetLongestItem(ByVal cbo As ComboBox) As Integer
 
-        Dim gr As Graphics = cbo.CreateGraphics
         Dim LongestString As String
         Dim s As SizeF
         Dim w As Single
-        With cbo
-            For i As Integer = 0 To .Items.Count - 1
-                LongestString = .Items(i).ToString
-                s = gr.MeasureString(New String(LongestString.ToCharArray), cbo.Font)
-                If s.Width > w Then w = s.Width
-            Next i
-        End With
+        Using gr As Graphics = cbo.CreateGraphics
+            With cbo
+                For i As Integer = 0 To .Items.Count - 1
+                    LongestString = .Items(i).ToString
+                    s = gr.MeasureString(New String(LongestString.ToCharArray), cbo.Font)
+                    If s.Width > w Then w = s.Width
+                Next i
+            End With
+        End Using
 
         Return CInt(w)
 
@@ -1859,17 +1861,18 @@ Module modGlobal
                 ColumnIndex = tbl.Columns(ColumnName).Ordinal
             End If
 
-            Dim gr As Graphics = qdd.CreateGraphics
-            With tbl
-                For j As Integer = 0 To .Rows.Count - 1
-                    ' A DBNull cell is not Nothing, so it is measured as an empty string.
-                    If .Rows(j)(ColumnIndex) IsNot Nothing Then
-                        theItem = .Rows(j)(ColumnIndex).ToString
-                        s = gr.MeasureString(New String(theItem.ToCharArray), qdd.Font)
-                        If s.Width > w Then w = s.Width
-                    End If
-                Next j
-            End With
+            Using gr As Graphics = qdd.CreateGraphics
+                With tbl
+                    For j As Integer = 0 To .Rows.Count - 1
+                        ' A DBNull cell is not Nothing, so it is measured as an empty string.
+                        If .Rows(j)(ColumnIndex) IsNot Nothing Then
+                            theItem = .Rows(j)(ColumnIndex).ToString
+                            s = gr.MeasureString(New String(theItem.ToCharArray), qdd.Font)
+                            If s.Width > w Then w = s.Width
+                        End If
+                    Next j
+                End With
+            End Using
 
         Catch ex As Exception
             Return 0
