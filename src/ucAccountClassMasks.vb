@@ -2,6 +2,7 @@ Imports TELTANORSystem.ConstantsAndStructures.TELTANOREnumerations
 Imports TELTANORSystem.GUI.Controls
 Public Class ucAccountClassMasks
     Private WithEvents _SelectorForm As frmMasterFileSelect
+    Private _ValuesSet As Boolean
     ''' <summary>
     ''' The default is one, which matches the designer layout.
     ''' </summary>
@@ -61,6 +62,7 @@ Public Class ucAccountClassMasks
         ' Clearing first means slots past the end of values end up empty. A Nothing array leaves
         ' all ten cleared, and entries past the tenth are ignored.
         ClearField()
+        _ValuesSet = True
         If values IsNot Nothing Then
             If values.Length > 0 Then qac1.ClipText = values(0)
             If values.Length > 1 Then qac2.ClipText = values(1)
@@ -121,8 +123,8 @@ Public Class ucAccountClassMasks
     End Function
 
     Private Sub ucAccountClassMasks_Load(sender As Object, e As EventArgs) Handles MyBase.Load
-        ' Masks loaded with SetValues before the control is first shown are wiped here.
-        ClearField()
+        ' Masks loaded with SetValues before the control is first shown are kept.
+        If Not _ValuesSet Then ClearField()
     End Sub
 
     Friend Sub SetupAcctClasses(di As String, yr As String)
