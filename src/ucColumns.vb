@@ -189,6 +189,7 @@ Public Class ucColumns
 
         Me._SelectorForm = New frmMasterFileSelect("useevents", "columns", False, True)
         Me._SelectorForm.ShowDialog()
+        Me._SelectorForm.Dispose()
     End Sub
 
     Private Sub _SelectorForm_ReturnData(ByVal s() As String) Handles _SelectorForm.ReturnData
