@@ -357,10 +357,8 @@ Public Class frmPP0712
                         Select Case MH.strStatus
                             Case "00"
                             Case "01"
-                            ' End stops the whole application, not just this form.
                             Case "02", "03"
                                 _IsProcessing = False
-                                End
                         End Select
                     Case Else
                 End Select
@@ -398,8 +396,9 @@ Public Class frmPP0712
 
         ' The sender must be a TELTANORSocketProxy or this cast throws.
         If CType(sender, TELTANORSystem.TELTANORNetBase.TELTANORSocketProxy).ServerDataType = "MPE" Then
-            ' MPE data is read as whole 72-character records, e.g. 144 characters give two lines.
-            Dim x As Double = strInfo.Length / 72
+            ' MPE data is read as 72-character records with a partial last record counted, e.g.
+            ' 144 characters give two lines and 150 give three.
+            Dim x As Double = Math.Ceiling(strInfo.Length / 72)
             ReDim Preserve holdJobScript(CInt(x) + intJobScriptEntries)
             For y = 1 To x
                 skipFlag = getJobScriptLine(Mid(strInfo, 1 + ((CInt(y) - 1) * 72), 72))
@@ -427,8 +426,8 @@ Public Class frmPP0712
             intJobScriptEntries += CInt(x)
         End If
 
-        ' Each "!"-separated segment of the raw reply is also appended on its own line.
-        For Each Line As String In strInfo.Split("!"c)
+        ' Each segment after a "!" in the raw reply is also appended on its own line.
+        For Each Line As String In strInfo.Split("!"c).Skip(1)
             frmJobScript.RichTextBox1.Text &= Environment.NewLine & "!" & Line.Trim
         Next
 
@@ -437,9 +436,9 @@ Public Class frmPP0712
 
     Private Function getJobScriptLine(ByVal s1 As String) As String
         Dim bucket As String = ""
-        ' An exact "PACT" record is marked with "!" and gets no line break, so it joins the next
-        ' line; every other record ends with a new line.
-        If s1 = "PACT" Then
+        ' A record that trims to "PACT" is marked with "!" and gets no line break, so it joins the
+        ' next line; every other record ends with a new line.
+        If s1.Trim = "PACT" Then
             bucket &= " !" & s1.Trim
         Else
             bucket &= " " & s1.Trim & Environment.NewLine
@@ -490,8 +489,8 @@ Public Class frmPP0712
             data(1) = Trim(.qtbFY.Text)
             data(2) = getCCYYMMDDStringFromDate(.qdpFrom.DateOnScreen)
             data(3) = getCCYYMMDDStringFromDate(.qdpTo.DateOnScreen)
-            ' Substring(0, 1) needs at least one character in the sort option text.
-            data(4) = .qcbSortOption.Text.Substring(0, 1)
+            ' An empty sort option text stores "".
+            data(4) = Strings.Left(.qcbSortOption.Text, 1)
             data(5) = "" : data(6) = ""
 
             ' GetValues must return at least ten entries for this copy.
