@@ -13,7 +13,7 @@ Partial Public Class frmPP0070BC
         ' All day dates are counted from the fiscal year start of Dateto, so Datefrom is taken to
         ' fall in that same fiscal year.
         Dim FSY As Date = FiscalYearStartDate(Dateto)
-        Dim String_Renamed As String
+        Dim headerText As String
         Dim line(6) As String
         Dim i As Integer
         Dim fi As Integer
@@ -50,8 +50,8 @@ Partial Public Class frmPP0070BC
         Next
 
         For i = 0 To columns.Length - 1
-            String_Renamed = ColumnHeaderTextFTE(columns(i))
-            qgFTESummaryAD.Columns(i).HeaderText = String_Renamed
+            headerText = ColumnHeaderTextFTE(columns(i))
+            qgFTESummaryAD.Columns(i).HeaderText = headerText
         Next
 
         '----for ActualDousted
