@@ -170,7 +170,7 @@ Public Class frmPP0704
 
         Dim msg As String = ""
         Dim cmd As String
-        Dim option_Renamed As String
+        Dim commandOption As String
 
         ' The counter and text box are reset so that each submit starts a new job script.
         ' ProcessReport only appends to them.
@@ -193,13 +193,13 @@ Public Class frmPP0704
         End Select
 
         cmd = "03"
-        option_Renamed = "01"
+        commandOption = "01"
 
         Select Case _ReportSelection
             Case "PP0704"
 
                 cmd = "03"
-                option_Renamed = "01"
+                commandOption = "01"
         End Select
 
 
@@ -249,7 +249,7 @@ Public Class frmPP0704
         AddHandler EntryPoint._SCB.NotifyServerTimeout, AddressOf HandleTimeout
 
         ' The handlers are attached before the send so a fast reply is not missed.
-        EntryPoint._MySocketProxy.SendCommand(New TELTANORDataStructures.ServerCommandInfo(EntryPoint._MySocketProxy.TaskInfo, cmd, option_Renamed, "00", "Y", msg))
+        EntryPoint._MySocketProxy.SendCommand(New TELTANORDataStructures.ServerCommandInfo(EntryPoint._MySocketProxy.TaskInfo, cmd, commandOption, "00", "Y", msg))
 
         'Wait 2 minutes for a reply.
         Dim startTime = DateAndTime.Now
