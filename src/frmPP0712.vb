@@ -333,7 +333,7 @@ Public Class frmPP0712
 
     Protected Friend Sub ProcessReport(ByVal sender As Object, ByRef MH As TELTANORSocketProxy.MessageHeaderNET, ByVal strInfo As String, ByVal ServerReqStatus As TELTANORSocketProxy.ServerRequestStatus)
 
-        Dim skipFlag As String
+        Dim jobScriptLine As String
 
         ' Handlers are detached only on the final "Done" message; earlier chunks leave them
         ' attached so later chunks still arrive here.
@@ -401,9 +401,9 @@ Public Class frmPP0712
             Dim x As Double = Math.Ceiling(strInfo.Length / 72)
             ReDim Preserve holdJobScript(CInt(x) + intJobScriptEntries)
             For y = 1 To x
-                skipFlag = getJobScriptLine(Mid(strInfo, 1 + ((CInt(y) - 1) * 72), 72))
-                frmJobScript.RichTextBox1.Text &= skipFlag
-                holdJobScript(CInt(y - 1) + intJobScriptEntries) = skipFlag
+                jobScriptLine = getJobScriptLine(Mid(strInfo, 1 + ((CInt(y) - 1) * 72), 72))
+                frmJobScript.RichTextBox1.Text &= jobScriptLine
+                holdJobScript(CInt(y - 1) + intJobScriptEntries) = jobScriptLine
             Next
 
             intJobScriptEntries += CInt(x)
@@ -418,9 +418,9 @@ Public Class frmPP0712
             ' after intJobScriptEntries.
             ReDim Preserve holdJobScript(CInt(x) + intJobScriptEntries)
             For y = 1 To x
-                skipFlag = getJobScriptLine(Mid(strInfo, 1 + ((CInt(y) - 1) * 128), 128))
-                frmJobScript.RichTextBox1.Text &= skipFlag
-                holdJobScript(CInt(y - 1) + intJobScriptEntries) = skipFlag
+                jobScriptLine = getJobScriptLine(Mid(strInfo, 1 + ((CInt(y) - 1) * 128), 128))
+                frmJobScript.RichTextBox1.Text &= jobScriptLine
+                holdJobScript(CInt(y - 1) + intJobScriptEntries) = jobScriptLine
             Next
 
             intJobScriptEntries += CInt(x)
