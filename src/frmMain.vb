@@ -632,7 +632,7 @@ Public Class frmMain
     Private Sub LoadApplicationSettingsManager()
 
         Dim fullFileNameByApp As String
-        Dim seraializedData As String
+        Dim serializedData As String
         Dim saveFile As FileStream
         Dim bytesStream As Byte()
 
@@ -641,8 +641,8 @@ Public Class frmMain
         _mySLO.__id = "LoadApplicationSettingsManager_mySLO.ALLSETTINGS"
         ' The expected size is the ALLSETTINGSLENGTH_U value stored by SaveSettings at the last
         ' save. CInt throws if that stored value is not numeric.
-        seraializedData = _mySLO.RetrieveSerializedObject(fullFileNameByApp, "ALLSETTINGS", CInt(SettingsAppSettingsManagerSavedBytesCountU))
-        If String.IsNullOrEmpty(seraializedData) Then
+        serializedData = _mySLO.RetrieveSerializedObject(fullFileNameByApp, "ALLSETTINGS", CInt(SettingsAppSettingsManagerSavedBytesCountU))
+        If String.IsNullOrEmpty(serializedData) Then
             UpdateApplicationSettingsManager()
             Exit Sub
         End If
@@ -659,7 +659,7 @@ Public Class frmMain
         Try
             ' Encoding.Default maps through the machine's ANSI code page, as Chr does when saving.
             ' The round trip holds only when both ends use the same code page.
-            bytesStream = Encoding.Default.GetBytes(seraializedData)
+            bytesStream = Encoding.Default.GetBytes(serializedData)
         Catch ex As Exception
         End Try
         Try
@@ -671,7 +671,7 @@ Public Class frmMain
         End Try
 
         fullFileNameByApp = "$GLOBALBFTEDI" & TELTANORClass.UserDiNo
-        seraializedData = _mySLO.RetrieveSerializedObject(fullFileNameByApp, "ALLSETTINGS", CInt(SettingsAppSettingsManagerSavedBytesCountD))
+        serializedData = _mySLO.RetrieveSerializedObject(fullFileNameByApp, "ALLSETTINGS", CInt(SettingsAppSettingsManagerSavedBytesCountD))
 
         Try
             saveFile = New System.IO.FileStream(ApplicationSettingsManager.SerializationFolder & "ApplicationSettingsManagerD.asm", FileMode.Create)
@@ -683,7 +683,7 @@ Public Class frmMain
 
         bytesStream = Nothing
         Try
-            bytesStream = Encoding.Default.GetBytes(seraializedData)
+            bytesStream = Encoding.Default.GetBytes(serializedData)
         Catch ex As Exception
         End Try
         Try
@@ -696,7 +696,7 @@ Public Class frmMain
         End Try
 
         fullFileNameByApp = "$GLOBALBFTE$"
-        seraializedData = _mySLO.RetrieveSerializedObject(fullFileNameByApp, "ALLSETTINGS", CInt(SettingsAppSettingsManagerSavedBytesCountG))
+        serializedData = _mySLO.RetrieveSerializedObject(fullFileNameByApp, "ALLSETTINGS", CInt(SettingsAppSettingsManagerSavedBytesCountG))
 
 
         Try
@@ -706,7 +706,7 @@ Public Class frmMain
         End Try
         bytesStream = Nothing
         Try
-            bytesStream = Encoding.Default.GetBytes(seraializedData)
+            bytesStream = Encoding.Default.GetBytes(serializedData)
         Catch ex As Exception
         End Try
         Try
@@ -830,7 +830,7 @@ Public Class frmMain
         ApplicationSettingsManager.Serialize(_myAppSettingsMgr)
 
         Dim mySLO As SerializedObjectSaver
-        Dim seraializedData As String = Nothing
+        Dim serializedData As String = Nothing
         Dim saveFile As FileStream
         Dim fullFileName As String
         Dim fullFileNameByApp As String
@@ -855,7 +855,7 @@ Public Class frmMain
         _SaveBytesG = bytesStream
 
         ' One character per byte, so the string length equals the byte count.
-        seraializedData = ByteArrayToString(bytesStream)
+        serializedData = ByteArrayToString(bytesStream)
         Try
             saveFile.Close()
         Catch ex As Exception
@@ -864,10 +864,10 @@ Public Class frmMain
 
         ' Send the data to the socket server
         fullFileNameByApp = "$GLOBALBFTE$"
-        mySLO.SaveSerializedObject(fullFileNameByApp, "ALLSETTINGS", seraializedData)
+        mySLO.SaveSerializedObject(fullFileNameByApp, "ALLSETTINGS", serializedData)
 
 
-        seraializedData = Nothing
+        serializedData = Nothing
         fullFileName = ApplicationSettingsManager.SerializationFolder & "ApplicationSettingsManagerD.asm"
         Try
             saveFile = New System.IO.FileStream(fullFileName, FileMode.Open, FileAccess.Read)
@@ -883,7 +883,7 @@ Public Class frmMain
         _SaveBytesD = bytesStream
 
 
-        seraializedData = ByteArrayToString(bytesStream)
+        serializedData = ByteArrayToString(bytesStream)
         Try
             saveFile.Close()
         Catch ex As Exception
@@ -892,10 +892,10 @@ Public Class frmMain
 
 
         fullFileNameByApp = "$GLOBALBFTEDI" & TELTANORClass.UserDiNo
-        mySLO.SaveSerializedObject(fullFileNameByApp, "ALLSETTINGS", seraializedData)
+        mySLO.SaveSerializedObject(fullFileNameByApp, "ALLSETTINGS", serializedData)
 
 
-        seraializedData = Nothing
+        serializedData = Nothing
 
         fullFileName = ApplicationSettingsManager.SerializationFolder & "ApplicationSettingsManagerU.asm"
         Try
@@ -909,7 +909,7 @@ Public Class frmMain
 
         _SaveBytesU = bytesStream
 
-        seraializedData = ByteArrayToString(bytesStream)
+        serializedData = ByteArrayToString(bytesStream)
         Try
             saveFile.Close()
         Catch ex As Exception
@@ -917,7 +917,7 @@ Public Class frmMain
         End Try
 
         fullFileNameByApp = "$GLOBALBFTE@" & TELTANORClass.UserName.Trim
-        mySLO.SaveSerializedObject(fullFileNameByApp, "ALLSETTINGS", seraializedData)
+        mySLO.SaveSerializedObject(fullFileNameByApp, "ALLSETTINGS", serializedData)
 
     End Sub
 #End Region
