@@ -416,10 +416,7 @@ Public Class frmPP0704
         If CType(sender, TELTANORSocketProxy).ServerDataType = "MPE" Then
             ' This is a ceiling division, so a trailing partial line is also read. For example,
             ' 144 characters give two lines and 150 characters give three.
-            jobscriptLen = strInfo.Length() \ 72
-            If strInfo.Length Mod 72 <> 0 Then
-                jobscriptLen = jobscriptLen + 1
-            End If
+            jobscriptLen = Math.Ceiling(strInfo.Length() / 72)
             ' ReDim Preserve keeps the lines from earlier replies to the same request, and
             ' intJobScriptEntries offsets the new ones after them. The array is Shared, so every
             ' instance of the form writes to the same script.

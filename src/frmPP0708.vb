@@ -374,7 +374,7 @@ Public Class frmPP0708
 
             ' MPE replies are cut into 72-character lines, so a 144-character reply gives two
             ' lines.
-            jobScriptEntries1 = (Len(strInfo) + 71) \ 72
+            jobScriptEntries1 = Math.Ceiling(Len(strInfo) / 72)
 
             ' ReDim Preserve keeps lines from earlier replies, and each new line goes after the
             ' intJobScriptEntries already stored.

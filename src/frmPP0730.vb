@@ -363,10 +363,7 @@ Public Class frmPP0730
         ' characters give 5 records.
         If CType(sender, TELTANORSystem.TELTANORNetBase.TELTANORSocketProxy).ServerDataType = "MPE" Then
 
-            TotalLines = strInfo.Length \ 72 'Rev#25 Added TotalLines to get a count of Job Script lines
-            If strInfo.Length Mod 72 <> 0 Then
-                TotalLines = TotalLines + 1
-            End If
+            TotalLines = Math.Ceiling(strInfo.Length / 72) 'Rev#25 Added TotalLines to get a count of Job Script lines
             ' Grows the array past the entries from earlier chunks, so they survive and this chunk
             ' appends after them.
             ReDim Preserve holdJobScript(CInt(TotalLines) + intJobScriptEntries) 'Rev#25 Added ReDim Preserve
