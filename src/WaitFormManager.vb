@@ -9,8 +9,8 @@ Public Class WaitFormManager
   Shared T As System.Threading.Thread
   Friend Shared Sub ShowWaitForm(theMessage As String)
     frmWait.WaitMessage = theMessage
-    ' Throws InvalidOperationException if called again before the previous run has completed.
-    BW.RunWorkerAsync()
+    ' Shown and painted at once, so it stands while the caller works on this thread.
+    ShowtheForm()
   End Sub
 
   Friend Shared Sub CloseWaitForm()
@@ -18,6 +18,7 @@ Public Class WaitFormManager
   End Sub
   Private Shared Sub ShowtheForm()
     _waitForm.Show()
+    _waitForm.Refresh()
 
   End Sub
 

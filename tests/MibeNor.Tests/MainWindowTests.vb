@@ -18,6 +18,19 @@ Public Class MainWindowTests
         End Get
     End Property
 
+    <Fact>
+    Public Sub TheWaitFormShowsAtOnceAndHidesWhenClosed()
+        App.Start()
+        Dim shown As Func(Of Boolean) = Function() Application.OpenForms.OfType(Of frmWait).Any(Function(w) w.Visible)
+        Assert.True(App.Get(Function()
+                                WaitFormManager.ShowWaitForm("Working ...")
+                                WaitFormManager.ShowWaitForm("Still working ...")
+                                Return shown()
+                            End Function), "shown before the caller's work ends, and shown again without a throw")
+        App.Do(Sub() WaitFormManager.CloseWaitForm())
+        Assert.False(App.Get(shown), "hidden")
+    End Sub
+
     Private Shared ReadOnly Steps As New Dictionary(Of String, Func(Of String)) From {
         {"Layout", Function()
                        App.Do(Sub() M.Bounds = New Rectangle(150, 120, 800, 560))
