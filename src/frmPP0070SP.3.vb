@@ -96,9 +96,9 @@ Partial Public Class frmPP0070SP
         If OriginalBFTESysParms.BfspDist IsNot Nothing Then
             Dim DeleteParms As New GlobalServerCalls.BFTESystemParmsDeleteParms
             DeleteParms.DiNo = TELTANORClass.UserDiNo
-            ' The year sent is whatever the FY box holds at click time. That box stays editable in
+            ' The year sent is the loaded record's, not the FY box's, which stays editable in
             ' inspect mode.
-            DeleteParms.FY = FormatNumericTextBox(qtbFY, 0)
+            DeleteParms.FY = GetLoadedYear()
 
             ' If the server call returns False, the fields and the current mode are left
             ' untouched.
